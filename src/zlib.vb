@@ -1,0 +1,149 @@
+Option Compare Text
+
+Imports System.Runtime.InteropServices
+
+Module zlib
+
+    Private Declare Function gzread Lib "zlib.dll" (ByVal file As IntPtr, ByVal buf As IntPtr, ByVal len As Integer) As Integer
+    Private Declare Function gzwrite Lib "zlib.dll" (ByVal file As IntPtr, ByVal buf As IntPtr, ByVal len As Integer) As Integer
+    Private Declare Function gzopen Lib "zlib.dll" (ByVal path As IntPtr, ByVal mode As IntPtr) As IntPtr
+    Private Declare Function gzclose Lib "zlib.dll" (ByVal file As IntPtr) As Integer
+    Private Declare Function compress Lib "zlib.dll" (ByVal dest As IntPtr, ByRef destLen As Integer, ByVal src As IntPtr, ByVal srcLen As Integer) As Integer
+    Private Declare Function uncompress Lib "zlib.dll" (ByVal dest As IntPtr, ByRef destLen As Integer, ByVal src As IntPtr, ByVal srcLen As Integer) As Integer
+
+    Public Function gzReadFile(ByVal filename As String, ByRef data As String) As Boolean
+        Return False
+    End Function
+
+    Public Function gzWriteFile(ByVal filename As String, ByRef data As String) As Boolean
+        Dim handle As IntPtr
+        Dim success As Boolean = True
+        Try
+            handle = gzopen(Marshal.StringToHGlobalAnsi(filename), Marshal.StringToHGlobalAnsi("wb9"))
+            gzwrite(handle, Marshal.StringToHGlobalAnsi(data), data.Length)
+            gzclose(handle)
+        Catch ex As Exception
+            success = False
+        End Try
+        Return success
+    End Function
+
+    Public Function RunGzipTest() As Object
+        Dim text, mode0, mode9 As String
+        Dim file1 As String = "test1.txt.gz"
+        Dim file2 As String = "test2.txt.gz"
+        mode0 = New String(CType("wb0", Char()))
+        mode9 = New String(CType("wb9", Char()))
+        text = "this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house."
+        Dim gzFile, textPtr, mode0Ptr, mode9Ptr As IntPtr
+        Dim file1Ptr As IntPtr = Marshal.StringToHGlobalAnsi(file1)
+        Dim file2Ptr As IntPtr = Marshal.StringToHGlobalAnsi(file2)
+        mode0Ptr = Marshal.StringToHGlobalAnsi(mode0)
+        mode9Ptr = Marshal.StringToHGlobalAnsi(mode9)
+        textPtr = Marshal.StringToHGlobalUni(text)
+        gzFile = IntPtr.Zero
+        gzFile = gzopen(file1Ptr, mode0Ptr)
+        MsgBox(gzwrite(gzFile, textPtr, text.Length))
+        gzclose(gzFile)
+        gzFile = gzopen(file2Ptr, mode9Ptr)
+        MsgBox(gzwrite(gzFile, textPtr, text.Length))
+        gzclose(gzFile)
+    End Function
+
+    Public Function CompressString(ByVal src As String) As String
+        Try
+            Dim destLen As Integer
+            Dim destPtr As IntPtr
+            Dim srcLen As Integer = Len(src)
+            Dim rc As Integer
+            Dim srcPtr As IntPtr
+            Dim dest As String = New String(Chr(0), CInt(srcLen + srcLen * 0.01 + 12))
+            destLen = dest.Length
+            srcPtr = Marshal.StringToHGlobalUni(src)
+            destPtr = Marshal.StringToHGlobalUni(dest)
+            rc = compress(destPtr, destLen, srcPtr, src.Length * 2)
+            dest = Marshal.PtrToStringUni(destPtr)
+            CompressString = Left(dest, destLen)
+        Catch ex As Exception
+            CompressString = ""
+        End Try
+    End Function
+
+    Public Function DecompressString(ByVal src As String, ByVal OrigSize As Integer) As String
+        Dim destPtr, srcPtr As IntPtr
+        Dim rc As Integer
+        Dim dest As String = New String(Chr(0), OrigSize)
+        srcPtr = Marshal.StringToHGlobalUni(src)
+        destPtr = Marshal.StringToHGlobalUni(dest)
+        rc = uncompress(destPtr, OrigSize, srcPtr, src.Length * 2)
+        dest = Marshal.PtrToStringUni(destPtr)
+        Return Left(dest, OrigSize)
+    End Function
+
+    Public Function DecompressGzipString(ByVal src As String) As String
+        Dim b0, b1, b2, b3 As Byte
+        Dim bufferSize As Integer
+        Dim destPtr, srcPtr As IntPtr
+        Dim writer As New System.IO.StreamWriter("C:\test.txt.gz", False, System.Text.Encoding.ASCII)
+        writer.Write(src)
+        writer.Close()
+        If Asc(src.Chars(0)) <> 31 Then
+            MsgBox("invalid gzip format #1")
+            Return Nothing
+        End If
+        Dim originalSize, rc As Integer
+        Dim output, body As String
+        Dim bodyLength As Integer
+        Dim trailer As New GzipTrailer
+        b0 = CByte(Asc(src.Chars(src.Length - 4)))
+        b1 = CByte(Asc(src.Chars(src.Length - 3)))
+        b2 = CByte(Asc(src.Chars(src.Length - 2)))
+        b3 = CByte(Asc(src.Chars(src.Length - 1)))
+        originalSize = trailer.SetBytes(b0, b1, b2, b3)
+        If originalSize < 0 Then
+            MsgBox("invalid gzip format #2")
+            Return Nothing
+        End If
+        MsgBox("Original Size = " & originalSize.ToString())
+        body = src.Substring(9, src.Length - 17)
+        src = Nothing
+        bodyLength = body.Length
+        bufferSize = originalSize * 2
+        output = New String(Chr(0), bufferSize)
+        srcPtr = Marshal.StringToHGlobalAnsi(body)
+        destPtr = Marshal.StringToHGlobalAnsi(output)
+        rc = uncompress(destPtr, originalSize, srcPtr, bodyLength)
+        MsgBox("Result = " & rc.ToString())
+        output = Marshal.PtrToStringUni(destPtr, bufferSize \ 2)
+        MsgBox(Left(output, originalSize))
+        Return Left(output, originalSize)
+    End Function
+
+    Public Function DecompressGzipBuffer(ByRef src As Byte()) As String
+        Dim i As Integer
+        Dim writer As New System.IO.StreamWriter("C:\test.txt.gz", False, System.Text.Encoding.ASCII)
+        For i = 0 To src.Length - 1
+            writer.Write(Chr(src(i)))
+        Next
+        writer.Close()
+        Return "[nix]"
+    End Function
+
+    <StructLayout(LayoutKind.Explicit, Pack:=1)> _
+    Public Structure GzipTrailer
+        <FieldOffset(0)> Public Value As Integer
+        <FieldOffset(0)> Public Byte0 As Byte
+        <FieldOffset(1)> Public Byte1 As Byte
+        <FieldOffset(2)> Public Byte2 As Byte
+        <FieldOffset(3)> Public Byte3 As Byte
+
+        Public Function SetBytes(ByVal b0 As Byte, ByVal b1 As Byte, ByVal b2 As Byte, ByVal b3 As Byte) As Integer
+            Byte0 = b0
+            Byte1 = b1
+            Byte2 = b2
+            Byte3 = b3
+            Return Value
+        End Function
+    End Structure
+
+End Module
