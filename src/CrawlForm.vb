@@ -73,15 +73,15 @@ Public Class CrawlForm
         Me.AcceptButton = Me.StopButton
         Me.StopButton.Text = "Stop"
         Me.UrlBox.ReadOnly = True
-        Me.Engine.Base = Me.UrlBox.Text
-        Me.Engine.ThreadStatURL(0) = Me.StatUrl1Box
-        Me.Engine.ThreadStatURL(1) = Me.StatUrl2Box
-        Me.Engine.ThreadStatURL(2) = Me.StatUrl3Box
-        Me.Engine.ThreadStatURL(3) = Me.StatUrl4Box
-        Me.Engine.ThreadStatURL(4) = Me.StatUrl5Box
+        Me.Engine.BaseHost = Me.UrlBox.Text
+        Me.Engine.WorkerStatusBoxes(0) = Me.StatUrl1Box
+        Me.Engine.WorkerStatusBoxes(1) = Me.StatUrl2Box
+        Me.Engine.WorkerStatusBoxes(2) = Me.StatUrl3Box
+        Me.Engine.WorkerStatusBoxes(3) = Me.StatUrl4Box
+        Me.Engine.WorkerStatusBoxes(4) = Me.StatUrl5Box
         Me.Engine.RebuildVisitedHashes()
         ' The start address is queued before any worker starts.
-        Me.Engine.ResolveAndQueue(Me.UrlBox.Text, Me.Engine.Base)
+        Me.Engine.ResolveAndQueue(Me.UrlBox.Text, Me.Engine.BaseHost)
         For I = 0 To MaxThreads
             Me.Workers(I).Priority = WorkerPriority
             Me.Workers(I).Name = "worker" & I.ToString
@@ -110,12 +110,30 @@ Public Class CrawlForm
         Me.StopButton.Text = "Close"
     End Sub
 
+    Private Sub CrawlForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' A URL handed over by the caller wins over the base URL.
+        If PendingUrl <> "" Then
+            Me.UrlBox.Text = PendingUrl
+        Else
+            Me.UrlBox.Text = BaseUrl
+        End If
+        Me.PriorityBox.Text = AppSettings.GetRegistry("WorkerPriority", "Normal")
+        Dim I As Integer
+        For I = 0 To MaxThreads
+            Me.Workers(I) = New Thread(AddressOf Me.Engine.RunWorker)
+        Next I
+        Me.Engine.PendingCountBox = Me.QueueBox
+        Me.Engine.VisitedCountBox = Me.ReadyBox
+        Me.Engine.NotIndexedCountBox = Me.NotIndexedBox
+        Me.CenterToParent()
+    End Sub
+
     Private Sub UrlBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UrlBox.TextChanged
         Me.UrlBox.BackColor = SystemColors.Window
     End Sub
 
     Private Sub PriorityBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PriorityBox.SelectedIndexChanged
         ' The priority is saved on every change.
-        AppSettings.WriteRegKey("WorkerPriority", PriorityBox.Text)
+        AppSettings.SetRegistry("WorkerPriority", PriorityBox.Text)
     End Sub
 End Class

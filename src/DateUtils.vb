@@ -1,5 +1,14 @@
 Imports System.Text
 
+''' <summary>
+''' Precision of the dates written into the sitemap: day, minutes or seconds.
+''' </summary>
+Public Enum SitemapFormat
+    Day
+    Minutes
+    Seconds
+End Enum
+
 Module DateUtils
     ''' <summary>
     ''' The formats are tried in order and the first that parses wins. For example, "2004-07-01"
@@ -74,7 +83,7 @@ Module DateUtils
 
     ''' <summary>
     ''' The offset is always written as +00:00 and x is written as given, with no time-zone
-    ''' conversion. For example, 2004-07-01 09:05:03 with Date_Seconds gives
+    ''' conversion. For example, 2004-07-01 09:05:03 with Seconds gives
     ''' "2004-07-01T09:05:03+00:00".
     ''' </summary>
     Public Function FormatDate(ByVal x As System.DateTime, ByVal format As SitemapFormat) As String
@@ -84,14 +93,14 @@ Module DateUtils
 
         Select Case format
 
-            Case SitemapFormat.Date_Format
+            Case SitemapFormat.Day
                 z.AppendFormat("{0:0000}-{1:00}-{2:00}", x.Year, x.Month, x.Day)
 
-            Case SitemapFormat.Date_Hours
+            Case SitemapFormat.Minutes
                 z.AppendFormat("{0:0000}-{1:00}-{2:00}", x.Year, x.Month, x.Day)
                 z.AppendFormat("T{0:00}:{1:00}+00:00", x.Hour, x.Minute)
 
-            Case SitemapFormat.Date_Seconds
+            Case SitemapFormat.Seconds
                 z.AppendFormat("{0:0000}-{1:00}-{2:00}", x.Year, x.Month, x.Day)
                 z.AppendFormat("T{0:00}:{1:00}:{2:00}+00:00", x.Hour, x.Minute, x.Second)
 

@@ -27,8 +27,8 @@ Public Class DirectoryEditForm
 
     Private Sub DirectoryEditForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' _editedItem must be set before Load runs. An empty path means a new entry.
-        UrlTextBox.Text = _editedItem.SubItems(0).Text
-        PathTextBox.Text = _editedItem.SubItems(1).Text
+        PathTextBox.Text = _editedItem.SubItems(0).Text
+        UrlTextBox.Text = _editedItem.SubItems(1).Text
         If PathTextBox.Text = "" Then
             Me.Text = "Add Directory ..."
         End If

@@ -10,10 +10,10 @@ Public Class FtpUploadForm
 
     Private Sub StartButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
         Try
-            AppSettings.B16("FTPUser", UserTextBox.Text)
-            AppSettings.B16("FTPPass", PassTextBox.Text)
-            AppSettings.B16("FTPServer", ServerTextBox.Text)
-            AppSettings.B16("FTPPath", PathTextBox.Text)
+            AppSettings.SetRegistry("FTPUser", UserTextBox.Text)
+            AppSettings.SetRegistry("FTPPass", PassTextBox.Text)
+            AppSettings.SetRegistry("FTPServer", ServerTextBox.Text)
+            AppSettings.SetRegistry("FTPPath", PathTextBox.Text)
 
             LogTextBox.Text = ""
             Me.StartButton.Enabled = False
@@ -70,10 +70,10 @@ Public Class FtpUploadForm
 
         Me.CenterToParent()
 
-        UserTextBox.Text = AppSettings.A16("FTPUser", "anonymous")
-        PassTextBox.Text = AppSettings.A16("FTPPass", "")
-        ServerTextBox.Text = AppSettings.A16("FTPServer", "")
-        PathTextBox.Text = AppSettings.A16("FTPPath", "")
+        UserTextBox.Text = AppSettings.GetRegistry("FTPUser", "anonymous")
+        PassTextBox.Text = AppSettings.GetRegistry("FTPPass", "")
+        ServerTextBox.Text = AppSettings.GetRegistry("FTPServer", "")
+        PathTextBox.Text = AppSettings.GetRegistry("FTPPath", "")
 
     End Sub
 End Class

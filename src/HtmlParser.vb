@@ -1,5 +1,17 @@
 Module HtmlParser
     ''' <summary>
+    ''' States of ExtractAttributeValues, in the order a tag's parts are read.
+    ''' </summary>
+    Public Enum ParseState
+        Token_Stag
+        Token_Tag
+        Token_Attr
+        Token_Equal
+        Token_Fileref
+        Token_End
+    End Enum
+
+    ''' <summary>
     ''' Case-insensitive match of token at pos. With search True it moves forward one character at a
     ''' time until a match. With search False it checks only once at pos. Returns token and moves
     ''' pos past it, or returns "" when nothing matches.

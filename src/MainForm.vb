@@ -127,6 +127,19 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Open the web spider for url, or for the base URL when url is empty; the pages it
+    ''' finds land in the URLs tab
+    ''' </summary>
+
+    Public Sub StartSpider(ByVal url As String)
+        Dim crawl As New CrawlForm
+        crawl.BaseUrl = BaseUrlTextBox.Text
+        crawl.PendingUrl = url
+        crawl.Engine = New Spider(UrlsListView, FiltersListView, StatusTextBox, _settings.DateTimeFormat)
+        crawl.ShowDialog()
+    End Sub
+
+    ''' <summary>
     ''' Check the URLs of the current list
     ''' </summary>
 
@@ -404,8 +417,8 @@ Partial Public Class MainForm
                 ' In a merge, a base URL already in the box wins over the one in the file.
                 ' VB's And evaluates both sides here, which is harmless because both are
                 ' string comparisons.
-                If Not (_settings.BaseUrl = "") And BaseUrlTextBox.Text = "" Then
-                    BaseUrlTextBox.Text = _settings.BaseUrl
+                If Not (_settings.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
+                    BaseUrlTextBox.Text = _settings.ShortestUrl
                 End If
                 ' A merge keeps an existing store path. Replace below always switches the path
                 ' to the opened file.
@@ -416,10 +429,10 @@ Partial Public Class MainForm
                 ResetProject()
                 ' This is cleared before loading, so only a base URL read from this file can
                 ' reach the box at the check below.
-                _settings.BaseUrl = ""
+                _settings.ShortestUrl = ""
                 _settings.LoadConfigFile(openDialog.FileName)
-                If Not (_settings.BaseUrl = "") And BaseUrlTextBox.Text = "" Then
-                    BaseUrlTextBox.Text = _settings.BaseUrl
+                If Not (_settings.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
+                    BaseUrlTextBox.Text = _settings.ShortestUrl
                 End If
                 StoreIntoTextBox.Text = openDialog.FileName
         End Select
@@ -738,6 +751,7 @@ Partial Public Class MainForm
 
         Dim OpenAssistantOnStartup As String = AppSettings.GetRegistry("StartAssistantOnStartup", "1")
         If Not OpenAssistantOnStartup = "0" Then
+            RunAssistant()
         End If
         ''' 
         ''' Init date/time format
@@ -757,7 +771,7 @@ Partial Public Class MainForm
         End If
         ' Each SetTagVisibility call also writes its "1" or "0" back to the registry, so
         ' loading a setting rewrites it.
-        If AppSettings.GetRegistry("GenerateLastmodTag", "1") = "1" Then
+        If AppSettings.GetRegistry("GenerateLastModTag", "1") = "1" Then
             SetTagVisibility("lastmod", True)
         Else
             SetTagVisibility("lastmod", False)
@@ -1228,15 +1242,15 @@ Partial Public Class MainForm
         Select Case what
             Case "lastmod"
                 LastModTagMenuItem.Checked = value
-                _settings.GenerateLastMod = value
+                _settings.IncludeLastMod = value
                 AppSettings.SetRegistry("GenerateLastModTag", v)
             Case "changefreq"
                 ChangeFreqTagMenuItem.Checked = value
-                _settings.GenerateChangeFreq = value
+                _settings.IncludeChangeFreq = value
                 AppSettings.SetRegistry("GenerateChangeFrequencyTag", v)
             Case "priority"
                 PriorityTagMenuItem.Checked = value
-                _settings.GeneratePriority = value
+                _settings.IncludePriority = value
                 AppSettings.SetRegistry("GeneratePriorityTag", v)
         End Select
     End Sub
@@ -1313,7 +1327,7 @@ Partial Public Class MainForm
         ' Stored by enum name with ToString, and read back by the same names in MainForm_Load.
         AppSettings.SetRegistry("DefaultLastMod", what.ToString)
         ' set sitemap object
-        _settings.DefaultLastMod = what
+        _settings.EntrySource = what
         ' define menu
         LastModNoneMenuItem.Checked = False
         LastModAutoMenuItem.Checked = False
@@ -1343,7 +1357,7 @@ Partial Public Class MainForm
     ''' <param name="freq">     ChangeFreq key</param>
     Private Sub SetDefaultChangeFreq(ByVal freq As SitemapGenerator.ChangeFrequency)
         AppSettings.SetRegistry("DefaultChangeFreq", freq.ToString)
-        Me._settings.DefaultChangeFreq = freq
+        Me._settings.ChangeFrequencySetting = freq
         ' define menu
         ChangeFreqNoneMenuItem.Checked = (freq = SitemapGenerator.ChangeFrequency.NONE)
         ChangeFreqAlwaysMenuItem.Checked = (freq = SitemapGenerator.ChangeFrequency.ALWAYS)
@@ -1385,7 +1399,7 @@ Partial Public Class MainForm
     ''' <param name="priority">     priority key</param>
     Private Sub SetDefaultPriority(ByVal priority As SitemapGenerator.PriorityLevel)
         AppSettings.SetRegistry("DefaultPriority", priority.ToString)
-        Me._settings.DefaultPriority = priority
+        Me._settings.PrioritySetting = priority
         ' define menu
         PriorityNoneMenuItem.Checked = (priority = SitemapGenerator.PriorityLevel.NONE)
         PriorityZeroMenuItem.Checked = (priority = SitemapGenerator.PriorityLevel.PRIORITY00)

@@ -8,39 +8,39 @@ Imports System.Text
 Public Class SitemapGenerator
 
     Public Enum EntrySource2
-        UrlList
-        DirectoryScan
-        AccessLog
+        NONE
+        AUTOMATIC
+        NOW
     End Enum
 
     Public Enum ChangeFrequency
-        NotSet
-        Always
-        Hourly
-        Daily
-        Weekly
-        Monthly
-        Yearly
-        AlwaysAlt
+        NONE
+        ALWAYS
+        HOURLY
+        DAILY
+        WEEKLY
+        MONTHLY
+        YEARLY
+        NEVER
     End Enum
 
     ''' <summary>
-    ''' NotSet is 0, so each level's value is its priority in tenths plus one: Priority05 is 6
+    ''' NONE is 0, so each level's value is its priority in tenths plus one: PRIORITY05 is 6
     ''' and maps to "0.5".
     ''' </summary>
     Public Enum PriorityLevel
-        NotSet
-        Priority00
-        Priority01
-        Priority02
-        Priority03
-        Priority04
-        Priority05
-        Priority06
-        Priority07
-        Priority08
-        Priority09
-        Priority10
+        NONE
+        PRIORITY00
+        PRIORITY01
+        PRIORITY02
+        PRIORITY03
+        PRIORITY04
+        PRIORITY05
+        PRIORITY06
+        PRIORITY07
+        PRIORITY08
+        PRIORITY09
+        PRIORITY10
     End Enum
 
     Private Enum XmlTokenKind
@@ -80,10 +80,10 @@ Public Class SitemapGenerator
         Public PriorityValue As String
     End Structure
 
-    Public DateFormat As DateFormat = DateFormat.DateOnly
-    Public EntrySource As EntrySource2 = EntrySource2.UrlList
-    Public ChangeFrequencySetting As ChangeFrequency = ChangeFrequency.NotSet
-    Public PrioritySetting As PriorityLevel = PriorityLevel.NotSet
+    Public DateTimeFormat As SitemapFormat = SitemapFormat.Day
+    Public EntrySource As EntrySource2 = EntrySource2.NONE
+    Public ChangeFrequencySetting As ChangeFrequency = ChangeFrequency.NONE
+    Public PrioritySetting As PriorityLevel = PriorityLevel.NONE
 
     Public IncludeLastMod As Boolean = True
     Public IncludeChangeFreq As Boolean = True
@@ -145,12 +145,11 @@ Public Class SitemapGenerator
     End Sub
 
     ''' <summary>
-    ''' AlwaysAlt and Always both give "always". NotSet gives "", which BuildEntryXml leaves
-    ''' out.
+    ''' NONE gives "", which BuildEntryXml leaves out.
     ''' </summary>
     Public Function GetChangeFrequency() As String
         Select Case ChangeFrequencySetting
-            Case ChangeFrequency.NotSet
+            Case ChangeFrequency.NONE
                 Return ""
             Case ChangeFrequency.Always
                 Return "always"
@@ -164,8 +163,8 @@ Public Class SitemapGenerator
                 Return "monthly"
             Case ChangeFrequency.Yearly
                 Return "yearly"
-            Case ChangeFrequency.AlwaysAlt
-                Return "always"
+            Case ChangeFrequency.NEVER
+                Return "never"
             Case Else
                 Return ""
         End Select
@@ -173,7 +172,7 @@ Public Class SitemapGenerator
 
     Public Function GetPriorityText() As String
         Select Case PrioritySetting
-            Case PriorityLevel.NotSet
+            Case PriorityLevel.NONE
                 Return ""
             Case PriorityLevel.Priority00
                 Return "0.0"
@@ -566,7 +565,7 @@ Public Class SitemapGenerator
 
                 entry = emptyEntry
                 entry.Location = base + fileItem.Name
-                entry.LastModified = DateUtils.FormatDate(fileItem.LastWriteTime, DateFormat)
+                entry.LastModified = DateUtils.FormatDate(fileItem.LastWriteTime, DateTimeFormat)
                 entry.ChangeFreq = GetChangeFrequency()
                 entry.PriorityValue = GetPriorityText()
 
@@ -731,7 +730,7 @@ Public Class SitemapGenerator
 
                     ' The settings at load time are written into the row. Later changes to
                     ' ChangeFrequencySetting or PrioritySetting only reach lines without their
-                    ' own value if the setting was NotSet here.
+                    ' own value if the setting was NONE here.
                     obj.ChangeFreq = GetChangeFrequency()
                     obj.PriorityValue = GetPriorityText()
 
