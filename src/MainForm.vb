@@ -596,8 +596,10 @@ Partial Public Class MainForm
             urlForm.DateTimeFormat = _settings.DateTimeFormat
             urlForm.Item = UrlsListView.Items(index)
             urlForm.ShowDialog()
+            ' The dialogs edit the row in place, and Mono refuses to set a row to the item the
+            ' list already holds.
             If urlForm.Accepted Then
-                UrlsListView.Items(index) = urlForm.Item
+                If UrlsListView.Items(index) IsNot urlForm.Item Then UrlsListView.Items(index) = urlForm.Item
             End If
         End If
     End Sub
@@ -621,7 +623,7 @@ Partial Public Class MainForm
         listForm.Item = UrlListsListView.Items(index)
         listForm.ShowDialog()
         If listForm.Accepted Then
-            UrlListsListView.Items(index) = listForm.Item
+            If UrlListsListView.Items(index) IsNot listForm.Item Then UrlListsListView.Items(index) = listForm.Item
         End If
     End Sub
 
@@ -630,7 +632,7 @@ Partial Public Class MainForm
         directoryForm._editedItem = DirectoriesListView.Items(index)
         directoryForm.ShowDialog()
         If directoryForm._confirmed Then
-            DirectoriesListView.Items(index) = directoryForm._editedItem
+            If DirectoriesListView.Items(index) IsNot directoryForm._editedItem Then DirectoriesListView.Items(index) = directoryForm._editedItem
         End If
     End Sub
 
@@ -639,7 +641,7 @@ Partial Public Class MainForm
         logForm.CurrentItem = AccessLogsListView.Items(index)
         logForm.ShowDialog()
         If logForm.Accepted Then
-            AccessLogsListView.Items(index) = logForm.CurrentItem
+            If AccessLogsListView.Items(index) IsNot logForm.CurrentItem Then AccessLogsListView.Items(index) = logForm.CurrentItem
         End If
     End Sub
 

@@ -1,0 +1,150 @@
+''' <summary>
+''' The main window's jobs: start, generate, save, open, import, new and the Options menus.
+''' </summary>
+Public Class MainWindowTests
+
+    Private Shared Function UrlElements(ByVal sitemap As String) As String()
+        Return sitemap.Split({vbCrLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("<url>")).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub StartOpensWithTheThreeDefaultFilters()
+        Using main As MainForm = StartMainForm()
+            Assert.Equal({"*~", "/\.[^/]*$", "*/index.htm*"}, main.FiltersListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GenerateCollectsEverySourceOnceAndDropsWhatFiltersMatch()
+        Dim folder As String = TempFolder()
+        Dim list As String = Path.Combine(folder, "urls.txt")
+        File.WriteAllText(list, "http://site.test/a.html priority=0.1" & vbLf & "http://site.test/list.html priority=0.3" & vbLf & "http://site.test/old.html~" & vbLf)
+        Dim www As String = Path.Combine(folder, "www")
+        Directory.CreateDirectory(Path.Combine(www, "sub"))
+        File.WriteAllText(Path.Combine(www, "sub", "d.html"), "d")
+        File.SetLastWriteTime(Path.Combine(www, "sub", "d.html"), New DateTime(2006, 3, 4, 5, 6, 7))
+        Dim log As String = Path.Combine(folder, "access.log")
+        File.WriteAllText(log, "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /ok.html HTTP/1.1"" 200 5" & vbLf &
+                               "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""HEAD /same.html HTTP/1.0"" 304 0" & vbLf &
+                               "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /gone.html HTTP/1.1"" 404 9" & vbLf)
+        Using main As MainForm = StartMainForm()
+            main.DateFormatMinutesMenuItem.PerformClick()
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "2006-01-02", "daily", "0.8"}))
+            main._settings.AddUrlListFile(list, "")
+            main._settings.AddDirectory(www, "http://site.test/files")
+            main._settings.AddAccessLog(log, "")
+            main.GenerateSitemap()
+            Assert.Equal({"<url><loc>http://site.test/a.html</loc><lastmod>2006-01-02</lastmod><changefreq>daily</changefreq><priority>0.8</priority></url>",
+                          "<url><loc>http://site.test/list.html</loc><priority>0.3</priority></url>",
+                          "<url><loc>http://site.test/files/sub/d.html</loc><lastmod>2006-03-04T05:06+00:00</lastmod></url>",
+                          "<url><loc>/ok.html</loc></url>",
+                          "<url><loc>/same.html</loc></url>"}, UrlElements(main.SitemapTextBox.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheSitemapPlainAndGzipped()
+        Dim folder As String = TempFolder()
+        Dim target As String = Path.Combine(folder, "sitemap.xml")
+        Using main As MainForm = StartMainForm(),
+              dialogs As New Dialogs(Sub(f)
+                                         If TypeOf f Is SitemapTypeDialog Then
+                                             CType(f, SitemapTypeDialog).SitemapRadio.Checked = True
+                                             CType(f, SitemapTypeDialog).OkButton.PerformClick()
+                                         End If
+                                         Dialogs.ChooseFile(f, target)
+                                     End Sub)
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html?x=1&y=2", "", "", ""}))
+            main.GenerateSitemap()
+            main.SaveSitemap(False)
+            Assert.Equal(main.SitemapTextBox.Text + Environment.NewLine, File.ReadAllText(target))
+            Assert.Contains("<loc>http://site.test/a.html?x=1&amp;y=2</loc>", File.ReadAllText(target))
+            target = Path.Combine(folder, "sitemap.xml.gz")
+            main.SaveSitemap(True)
+            Using gzip As New IO.Compression.GZipStream(File.OpenRead(target), IO.Compression.CompressionMode.Decompress), reader As New StreamReader(gzip)
+                Assert.Equal(main.SitemapTextBox.Text, reader.ReadToEnd())
+            End Using
+            Assert.Equal({"Sitemap saved!", "Sitemap saved!"}, dialogs.Messages)
+            Assert.Equal(target, main.StoreIntoTextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASavedConfigurationOpensBackIntoANewProject()
+        Dim target As String = Path.Combine(TempFolder(), "project.xml")
+        Using main As MainForm = StartMainForm(),
+              dialogs As New Dialogs(Sub(f)
+                                         If TypeOf f Is SitemapTypeDialog Then CType(f, SitemapTypeDialog).OkButton.PerformClick()
+                                         If TypeOf f Is LoadOptionsForm Then CType(f, LoadOptionsForm).ReplaceButton.PerformClick()
+                                         Dialogs.ChooseFile(f, target)
+                                     End Sub)
+            main.BaseUrlTextBox.Text = "http://site.test/"
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "2006-01-02", "daily", "0.8"}))
+            main._settings.AddUrlListFile("/data/urls.txt", "UTF-8")
+            main._settings.AddDirectory("/data/www", "http://site.test/files/")
+            main._settings.AddAccessLog("/data/access.log", "")
+            main._settings.AddFilter("*.bak", "wildcard", "drop")
+            main.SaveSitemap(False)
+            main.ConfirmDiscardChanges()
+            Assert.Equal(0, main.UrlsListView.Items.Count)
+            Assert.Equal("", main.BaseUrlTextBox.Text)
+            main.OpenProject(target)
+            Assert.Equal("http://site.test/", main.BaseUrlTextBox.Text)
+            Assert.Equal({"http://site.test/a.html", "2006-01-02", "daily", "0.8"}, main.UrlsListView.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
+            Assert.Equal("UTF-8", main.UrlListsListView.Items(0).SubItems(1).Text)
+            Assert.Equal("http://site.test/files/", main.DirectoriesListView.Items(0).SubItems(1).Text)
+            Assert.Equal("/data/access.log", main.AccessLogsListView.Items(0).Text)
+            Assert.Equal(4, main.FiltersListView.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportUrlListFillsTheUrlsTab()
+        Dim list As String = Path.Combine(TempFolder(), "urls.txt")
+        File.WriteAllText(list, "# comment" & vbLf & "http://site.test/a.html changefreq=weekly lastmod=2006-01-02" & vbLf & "http://site.test/b.html priority=2.0" & vbLf)
+        Using main As MainForm = StartMainForm(), dialogs As New Dialogs(Sub(f) Dialogs.ChooseFile(f, list))
+            main.ImportUrlListMenuItem.PerformClick()
+            Assert.Equal({"http://site.test/a.html|2006-01-02|weekly|", "http://site.test/b.html|||"},
+                         main.UrlsListView.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewClearsTheProjectButKeepsDefaultFilters()
+        Using main As MainForm = StartMainForm()
+            main.BaseUrlTextBox.Text = "http://site.test/"
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "", "", ""}))
+            main._settings.AddDirectory("/data/www", "http://site.test/")
+            main._settings.AddFilter("*.bak", "wildcard", "drop")
+            main.NewMenuItem.PerformClick()
+            Assert.Equal("", main.BaseUrlTextBox.Text)
+            Assert.Equal(0, main.UrlsListView.Items.Count + main.DirectoriesListView.Items.Count)
+            Assert.Equal(3, main.FiltersListView.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OptionsChangeTheNextSitemapAndSurviveARestart()
+        Dim expected As String = "<url><loc>http://site.test/x.html</loc><changefreq>never</changefreq><priority>0.7</priority></url>"
+        Using main As MainForm = StartMainForm()
+            main.DateFormatDayMenuItem.PerformClick()
+            main.LastModTagMenuItem.PerformClick()
+            main.ChangeFreqNeverMenuItem.PerformClick()
+            main.PriorityPointSevenMenuItem.PerformClick()
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/x.html", "2006-01-02", "", ""}))
+            main.GenerateSitemap()
+            Assert.Equal({expected}, UrlElements(main.SitemapTextBox.Text))
+        End Using
+        Using restarted As MainForm = StartMainForm(fresh:=False)
+            Assert.True(restarted.DateFormatDayMenuItem.Checked AndAlso Not restarted.DateFormatSecondsMenuItem.Checked)
+            Assert.False(restarted.LastModTagMenuItem.Checked)
+            Assert.True(restarted.ChangeFreqNeverMenuItem.Checked)
+            Assert.True(restarted.PriorityPointSevenMenuItem.Checked)
+            Assert.Equal(SitemapFormat.Day, restarted._settings.DateTimeFormat)
+            restarted.UrlsListView.Items.Add(New ListViewItem({"http://site.test/x.html", "2006-01-02", "", ""}))
+            restarted.GenerateSitemap()
+            Assert.Equal({expected}, UrlElements(restarted.SitemapTextBox.Text))
+        End Using
+    End Sub
+
+End Class
