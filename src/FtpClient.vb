@@ -31,11 +31,12 @@ Public Class FtpClient
     End Sub
 
     ''' <summary>
-    ''' Returns the server's replies and the client's errors since the last call.
+    ''' Returns the server's replies and the client's errors since the last call. Without a
+    ''' connection they stay, so each call tells why.
     ''' </summary>
     Public Function X39() As String
         Dim text As String = log.ToString()
-        log.Length = 0
+        If Connected Then log.Length = 0
         Return text
     End Function
 

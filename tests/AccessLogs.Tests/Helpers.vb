@@ -50,6 +50,13 @@ Friend Class Dialogs
         Return True
     End Function
 
+    ''' <summary>
+    ''' Presses button once the timer's tick is over, for a button that opens a message box.
+    ''' </summary>
+    Public Shared Sub PressLater(ByVal button As Button)
+        button.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
+    End Sub
+
     Private Shared Function GetPrivate(ByVal target As Object, ByVal type As Type, ByVal name As String) As Object
         Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
