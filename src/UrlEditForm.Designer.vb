@@ -69,9 +69,9 @@ Partial Class UrlEditForm
         '
         'NowButton
         '
-        Me.NowButton.Location = New System.Drawing.Point(436, 40)
+        Me.NowButton.Location = New System.Drawing.Point(436, 38)
         Me.NowButton.Name = "NowButton"
-        Me.NowButton.Size = New System.Drawing.Size(68, 20)
+        Me.NowButton.Size = New System.Drawing.Size(68, 23)
         Me.NowButton.TabIndex = 2
         Me.NowButton.Text = "Now"
         '
