@@ -15,6 +15,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AboutShowsTheVersionAndCloses()
+        Using main As MainForm = StartMainForm()
+            main.AboutMenuItem.PerformClick()
+            Dim about As AboutForm = Application.OpenForms.OfType(Of AboutForm)().Single()
+            Assert.Contains(Constants.Version, about.VersionLabel.Text)
+            about.OkButton.PerformClick()
+            Assert.Empty(Application.OpenForms.OfType(Of AboutForm)())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GenerateCollectsEverySourceOnceAndDropsWhatFiltersMatch()
         Dim folder As String = TempFolder()
         Dim list As String = Path.Combine(folder, "urls.txt")

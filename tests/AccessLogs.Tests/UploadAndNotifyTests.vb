@@ -5,21 +5,27 @@
 Public Class UploadAndNotifyTests
 
     ''' <summary>
-    ''' Debian's pyftpdlib, serving folder to the user sitemap with the password secret.
+    ''' Runs body while Debian's pyftpdlib serves folder to the user sitemap with the password
+    ''' secret.
     ''' </summary>
-    Private Shared Function StartFtpServer(ByVal folder As String) As Process
-        Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -u sitemap -P secret -d " + folder) With {.UseShellExecute = False, .RedirectStandardError = True})
-        For i As Integer = 1 To 100
+    Private Shared Sub WithFtpServer(ByVal folder As String, ByVal body As Action)
+        Using server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 21 -w -u sitemap -P secret -d " + folder) With {.UseShellExecute = False, .RedirectStandardError = True})
             Try
-                Using probe As New Net.Sockets.TcpClient("127.0.0.1", 21)
-                    Return server
-                End Using
-            Catch
-                Threading.Thread.Sleep(100)
+                For i As Integer = 1 To 100
+                    Try
+                        Using probe As New Net.Sockets.TcpClient("127.0.0.1", 21)
+                        End Using
+                        Exit For
+                    Catch
+                        Threading.Thread.Sleep(100)
+                    End Try
+                Next
+                body()
+            Finally
+                server.Kill()
             End Try
-        Next
-        Return server
-    End Function
+        End Using
+    End Sub
 
     ''' <summary>
     ''' Upload from the Sitemap menu with the given password; returns the log box's text after
@@ -57,28 +63,20 @@ Public Class UploadAndNotifyTests
     <Fact>
     Public Sub UploadPutsTheSitemapOnTheFtpServer()
         Dim folder As String = TempFolder()
-        Using server As Process = StartFtpServer(folder)
-            Try
-                Dim log As String = Upload("secret")
-                Assert.Equal("<urlset>" & vbCrLf & "</urlset>" & vbCrLf, File.ReadAllText(Path.Combine(folder, "sitemap.xml")))
-                Assert.StartsWith("221", log)
-            Finally
-                server.Kill()
-            End Try
-        End Using
+        WithFtpServer(folder, Sub()
+                                  Dim log As String = Upload("secret")
+                                  Assert.Equal("<urlset>" & vbCrLf & "</urlset>" & vbCrLf, File.ReadAllText(Path.Combine(folder, "sitemap.xml")))
+                                  Assert.StartsWith("221", log)
+                              End Sub)
     End Sub
 
     <Fact>
     Public Sub UploadWithAWrongPasswordEndsInTheRefusal()
         Dim folder As String = TempFolder()
-        Using server As Process = StartFtpServer(folder)
-            Try
-                Assert.Contains("530 ", Upload("wrong"))
-                Assert.Empty(Directory.GetFiles(folder))
-            Finally
-                server.Kill()
-            End Try
-        End Using
+        WithFtpServer(folder, Sub()
+                                  Assert.Contains("530 ", Upload("wrong"))
+                                  Assert.Empty(Directory.GetFiles(folder))
+                              End Sub)
     End Sub
 
     <Fact>
