@@ -141,7 +141,7 @@ Public Class DialogTests
         Dim seen As Integer = 0
         Using dialogs As New Dialogs(Sub(f)
                                          If TypeOf f Is LoadOptionsForm Then CType(f, LoadOptionsForm).MergeButton.PerformClick()
-                                         Dialogs.ChooseFile(f, CType(f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(f), FileDialog)?.FileName)
+                                         Dialogs.ChooseFile(f)
                                          Dim assistant As AssistantForm = TryCast(f, AssistantForm)
                                          If assistant Is Nothing Then Return
                                          seen += 1

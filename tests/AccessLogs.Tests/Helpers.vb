@@ -40,11 +40,13 @@ Friend Class Dialogs
     End Sub
 
     ''' <summary>
-    ''' Types path into an open or save file dialog and presses its Open or Save button.
+    ''' Types path into an open or save file dialog, or without one the name the program
+    ''' preset, and presses its Open or Save button.
     ''' </summary>
-    Public Shared Function ChooseFile(ByVal f As Form, ByVal path As String) As Boolean
+    Public Shared Function ChooseFile(ByVal f As Form, Optional ByVal path As String = Nothing) As Boolean
         If f.GetType().Name <> "DialogForm" Then Return False
-        Dim dialog As Object = GetPrivate(f, f.GetType(), "owner")
+        Dim dialog As FileDialog = CType(GetPrivate(f, f.GetType(), "owner"), FileDialog)
+        If path Is Nothing Then path = dialog.FileName
         CType(GetPrivate(dialog, GetType(FileDialog), "fileNameComboBox"), ComboBox).Text = path
         CType(GetPrivate(dialog, GetType(FileDialog), "openSaveButton"), Button).PerformClick()
         Return True
