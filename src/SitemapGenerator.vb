@@ -1140,7 +1140,9 @@ Public Class SitemapGenerator
         ' fields go out as stored.
         bulk = bulk + "<url><loc>" + HttpUtility.HtmlEncode(e.Location) + "</loc>"
         ' In VB a string compared with Nothing is equal to it when empty, so both Nothing and
-        ' "" leave the element out.
+        ' "" count as no date: the default last modified date NOW gives it the time of
+        ' generation, NONE and AUTOMATIC leave the element out.
+        If EntrySource = EntrySource2.NOW AndAlso e.LastModified = Nothing Then e.LastModified = DateUtils.FormatDate(DateTime.Now, DateTimeFormat)
         If IncludeLastMod = True AndAlso e.LastModified <> Nothing Then
             bulk = bulk + "<lastmod>" + e.LastModified + "</lastmod>"
         End If

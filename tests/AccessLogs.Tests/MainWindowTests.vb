@@ -158,4 +158,29 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DefaultLastModNowDatesEntriesWithoutADateAndSurvivesARestart()
+        Dim log As String = Path.Combine(TempFolder(), "access.log")
+        File.WriteAllText(log, "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /ok.html HTTP/1.1"" 200 5" & vbLf)
+        Using main As MainForm = StartMainForm()
+            main.DateFormatMinutesMenuItem.PerformClick()
+            main.LastModNowMenuItem.PerformClick()
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "2006-01-02", "", ""}))
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/b.html", "", "", ""}))
+            main._settings.AddAccessLog(log, "")
+            Dim before As String = DateUtils.FormatDate(DateTime.Now, SitemapFormat.Minutes)
+            main.GenerateSitemap()
+            Dim stamp As String = If(UrlElements(main.SitemapTextBox.Text)(1).Contains(before), before, DateUtils.FormatDate(DateTime.Now, SitemapFormat.Minutes))
+            Assert.Equal({"<url><loc>http://site.test/a.html</loc><lastmod>2006-01-02</lastmod></url>",
+                          "<url><loc>http://site.test/b.html</loc><lastmod>" & stamp & "</lastmod></url>",
+                          "<url><loc>/ok.html</loc><lastmod>" & stamp & "</lastmod></url>"}, UrlElements(main.SitemapTextBox.Text))
+        End Using
+        Using restarted As MainForm = StartMainForm(fresh:=False)
+            Assert.True(restarted.LastModNowMenuItem.Checked)
+            restarted.UrlsListView.Items.Add(New ListViewItem({"http://site.test/b.html", "", "", ""}))
+            restarted.GenerateSitemap()
+            Assert.Contains("<lastmod>", restarted.SitemapTextBox.Text)
+        End Using
+    End Sub
+
 End Class
