@@ -64,9 +64,10 @@ Public Class DirectoryEditForm
         dlg.FileName = PathTextBox.Text
         dlg.Title = "Choose a directory"
         If dlg.ShowDialog() = DialogResult.OK Then
-            ' Keeps the text before the last backslash, e.g. "C:\site\index.html" gives "C:\site".
-            Dim i As Integer = dlg.FileName.LastIndexOf("\")
-            PathTextBox.Text = dlg.FileName.Substring(0, i)
+            ' Keeps the text before the last directory separator, e.g. "C:\site\index.html" gives
+            ' "C:\site"; a name without one leaves the path as it was.
+            Dim i As Integer = dlg.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
+            If i >= 0 Then PathTextBox.Text = dlg.FileName.Substring(0, i)
         End If
     End Sub
 

@@ -45,7 +45,7 @@ Public Class FtpUploadForm
                 ProgressBar.PerformStep()
                 LogTextBox.Text = FTP.X39()
 
-                FTP.Q39(SourceDirectory, SourceFileName, 184)        'Enviamos el fichero
+                FTP.Q39(SourceDirectory, PathTextBox.Text, 184)        'Enviamos el fichero
 
                 ProgressBar.PerformStep()
                 LogTextBox.Text = FTP.X39()
@@ -73,7 +73,8 @@ Public Class FtpUploadForm
         UserTextBox.Text = AppSettings.GetRegistry("FTPUser", "anonymous")
         PassTextBox.Text = AppSettings.GetRegistry("FTPPass", "")
         ServerTextBox.Text = AppSettings.GetRegistry("FTPServer", "")
-        PathTextBox.Text = AppSettings.GetRegistry("FTPPath", "")
+        ' Until a path is stored, the file goes where the sitemap URL points.
+        PathTextBox.Text = AppSettings.GetRegistry("FTPPath", SourceFileName)
 
     End Sub
 End Class

@@ -45,7 +45,7 @@ Module HtmlParser
         Dim c As Char, ok As Boolean = True
         Try
             Do
-                If pos + token.Length >= source.Length Then Exit Do
+                If pos >= source.Length Then Exit Do
                 ok = False
                 Dim tmp As CharEnumerator = token.GetEnumerator()
                 While tmp.MoveNext()
@@ -139,7 +139,7 @@ Module HtmlParser
             End While
         Catch e As System.Exception
             ' No message box while the thread is being aborted.
-            If System.Threading.Thread.CurrentThread.ThreadState <> Threading.ThreadState.AbortRequested Then
+            If (System.Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0 Then
                 MsgBox(e.Message & ": " & e.StackTrace)
             End If
         End Try

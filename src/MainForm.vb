@@ -275,12 +275,13 @@ Partial Public Class MainForm
 
     Public Sub DeleteSelectedEntries()
         Dim item As ListViewItem
-        ' loop .listviews Item
-        For Each item In GetCurrentListView().Items
+        ' loop over a copy of .listviews Items, as each removal shifts the rest
+        For Each item In New ArrayList(GetCurrentListView().Items)
             ' check if the current listviewitem is selected ...
             If item.Selected Then
                 ' remove item if it selected
                 GetCurrentListView().Items(item.Index).Remove()
+                _isUnsaved = True
             End If
         Next
     End Sub
@@ -316,9 +317,7 @@ Partial Public Class MainForm
         dialog.ShowDialog()
         Select Case dialog.Choice
             Case SitemapTypeDialog.SitemapChoice.Config
-                _isUnsaved = False
             Case SitemapTypeDialog.SitemapChoice.Sitemap
-                _isUnsaved = False
             Case SitemapTypeDialog.SitemapChoice.None
                 Return
         End Select
@@ -344,14 +343,21 @@ Partial Public Class MainForm
             Return
         End If
         UpdateRecentFiles(saveDialog.FileName)
-        If dialog.Choice = SitemapTypeDialog.SitemapChoice.Sitemap Then
-            ' Only a saved sitemap updates the store path, which UploadSitemap later reads as
-            ' its source.
-            StoreIntoTextBox.Text = saveDialog.FileName
-            _settings.SaveSitemap(saveDialog.FileName, gzip)
-        Else
-            _settings.WriteConfigFile(saveDialog.FileName, gzip)
-        End If
+        ' The project counts as saved once the file is written; a failed write leaves it unsaved.
+        Try
+            If dialog.Choice = SitemapTypeDialog.SitemapChoice.Sitemap Then
+                ' Only a saved sitemap updates the store path, which UploadSitemap later reads as
+                ' its source.
+                StoreIntoTextBox.Text = saveDialog.FileName
+                _settings.SaveSitemap(saveDialog.FileName, gzip)
+            Else
+                _settings.WriteConfigFile(saveDialog.FileName, gzip)
+            End If
+        Catch ex As Exception
+            MsgBox("The file could not be saved: " + ex.Message, MsgBoxStyle.Exclamation, "Information")
+            Return
+        End Try
+        _isUnsaved = False
     End Sub
 
     ''' <summary>
@@ -579,15 +585,16 @@ Partial Public Class MainForm
             urlForm.ShowDialog()
             If urlForm.Accepted Then
                 ' Only the non-empty columns of the combined item are copied back, and they go
-                ' to every selected row. The URL text in column 0 is never written.
+                ' to every selected row; a column left at "[]" keeps each row's own value. The
+                ' URL text in column 0 is never written.
                 For Each item In UrlsListView.SelectedItems
-                    If combined.SubItems(1).Text <> "" Then
+                    If combined.SubItems(1).Text <> "" AndAlso combined.SubItems(1).Text <> "[]" Then
                         item.SubItems(1).Text = combined.SubItems(1).Text
                     End If
-                    If combined.SubItems(2).Text <> "" Then
+                    If combined.SubItems(2).Text <> "" AndAlso combined.SubItems(2).Text <> "[]" Then
                         item.SubItems(2).Text = combined.SubItems(2).Text
                     End If
-                    If combined.SubItems(3).Text <> "" Then
+                    If combined.SubItems(3).Text <> "" AndAlso combined.SubItems(3).Text <> "[]" Then
                         item.SubItems(3).Text = combined.SubItems(3).Text
                     End If
                 Next
@@ -908,12 +915,13 @@ Partial Public Class MainForm
 
     Private Sub DeleteUrlContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteUrlContextMenuItem.Click
         Dim item As ListViewItem
-        ' loop .listviews Item
-        For Each item In GetCurrentListView().Items
+        ' loop over a copy of .listviews Items, as each removal shifts the rest
+        For Each item In New ArrayList(GetCurrentListView().Items)
             ' check if the current listviewitem is selected ...
             If item.Selected Then
                 ' remove item if it selected
                 GetCurrentListView().Items(item.Index).Remove()
+                _isUnsaved = True
             End If
         Next
     End Sub
@@ -958,8 +966,7 @@ Partial Public Class MainForm
     Private Sub MainTabs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainTabs.SelectedIndexChanged
         ' Delete and Edit are enabled only with a selection. Check is enabled only on the URLs
         ' tab when it has rows. GenerateButton is enabled in case 5, and no other case
-        ' disables it. Unlike UpdateSelectionState, this leaves EditEntryMenuItem and
-        ' DeleteEntryMenuItem untouched.
+        ' disables it. EditEntryMenuItem and DeleteEntryMenuItem follow Edit and Delete.
         Select Case MainTabs.SelectedIndex
             Case 0
                 ' URLs
@@ -1035,6 +1042,8 @@ Partial Public Class MainForm
                 DeleteButton.Enabled = False
                 EditButton.Enabled = False
         End Select
+        EditEntryMenuItem.Enabled = EditButton.Enabled
+        DeleteEntryMenuItem.Enabled = DeleteButton.Enabled
     End Sub
 
     ''' <summary>

@@ -489,7 +489,7 @@ Public Class SitemapGenerator
         Dim sw As IO.StreamWriter
 
         If save_as_gzip = True Then
-            zlib.gzWriteFile(filename, sitemapTextBox.Text)
+            If Not zlib.gzWriteFile(filename, sitemapTextBox.Text) Then Throw New IO.IOException("Could not write " + filename)
         Else
             sw = New IO.StreamWriter(filename)
             sw.WriteLine(sitemapTextBox.Text)
@@ -700,8 +700,10 @@ Public Class SitemapGenerator
         entryCount = 0
         limitReached = False
 
-        Do While EOF(fn) = False And limitReached = False
-            Dim c As Char = CChar(InputString(fn, 1))
+        ' A last line without a line feed of its own ends with the file.
+        Do While (EOF(fn) = False Or losb.Length > 0) And limitReached = False
+            Dim c As Char = Chr(10)
+            If EOF(fn) = False Then c = CChar(InputString(fn, 1))
 
             If comment = True And c = Chr(10) Then
                 comment = False
@@ -843,8 +845,10 @@ Public Class SitemapGenerator
 
         ' limitReached is shared by every source of the run, so this stops mid-file once the
         ' cap is hit.
-        Do While EOF(fn) = False And limitReached = False
-            Dim c As Char = CChar(InputString(fn, 1))
+        ' A last line without a line feed of its own ends with the file.
+        Do While (EOF(fn) = False Or losb.Length > 0) And limitReached = False
+            Dim c As Char = Chr(10)
+            If EOF(fn) = False Then c = CChar(InputString(fn, 1))
 
             If comment = True And c = Chr(10) Then
                 comment = False
@@ -1040,8 +1044,8 @@ Public Class SitemapGenerator
 
     ''' <summary>
     ''' Adds an entry for every logged request answered with 200 or 304. Other status codes and
-    ''' unparsable lines are dropped. The location is the path as logged; no base URL is added
-    ''' here.
+    ''' unparsable lines are dropped. The location is the logged path resolved against the base
+    ''' URL; without a base URL, or where the two don't resolve, it stays as logged.
     ''' </summary>
     Public Sub ParseAccessLogFile(ByVal filename As String, ByVal encoding As String)
         Dim i As Integer = 0
@@ -1053,6 +1057,7 @@ Public Class SitemapGenerator
         Dim losb As StringBuilder = New StringBuilder(4096)
         Dim line As String
         Dim countline As Integer = 0
+        Dim site, resolved As Uri
 
         If filesize > 10000000 Then
             MsgBox("File '" + filename + "' too large", _
@@ -1064,12 +1069,13 @@ Public Class SitemapGenerator
 
         losb.Length = 0
 
-        Do While EOF(fn) = False And limitReached = False
-            Dim c As Char = CChar(InputString(fn, 1))
+        ' A last line without a line feed of its own ends with the file.
+        Do While (EOF(fn) = False Or losb.Length > 0) And limitReached = False
+            Dim c As Char = Chr(10)
+            If EOF(fn) = False Then c = CChar(InputString(fn, 1))
 
-            ' A line is handled only when its line feed arrives, so text after the last line
-            ' feed is not read as a request. A carriage return stays in the line but comes
-            ' after the status code, which is the last part read.
+            ' A line is handled when its line feed arrives. A carriage return stays in the line
+            ' but comes after the status code, which is the last part read.
             If c = Chr(10) Then
                 i = 0
 
@@ -1082,6 +1088,7 @@ Public Class SitemapGenerator
 
                 obj.Location = ParseStatusLine(line, statuscode)
                 If statuscode = 200 Or statuscode = 304 Then
+                    If Uri.TryCreate(baseUrlTextBox.Text, UriKind.Absolute, site) AndAlso Uri.TryCreate(site, obj.Location, resolved) Then obj.Location = resolved.AbsoluteUri
                     obj.LastModified = Nothing
                     obj.ChangeFreq = GetChangeFrequency()
                     obj.PriorityValue = GetPriorityText()
@@ -1351,7 +1358,6 @@ Public Class SitemapGenerator
 
         For i = 0 To pattern.Length - 1 Step 1
             If text(parsePosition + i) <> pattern(i) Then Return False
-            i = i + 1
         Next
 
         Return True
@@ -1459,8 +1465,9 @@ Public Class SitemapGenerator
         ' A comment runs to "-->", not to the first '>', so '>' may appear inside a comment.
         If token = XmlTokenKind.Comment Then
             While parsePosition + 1 < text.Length And _
-                (text(parsePosition - 2) <> "-"c Or _
-                    text(parsePosition - 1) <> "-"c Or _
+                (parsePosition < 2 OrElse _
+                    text(parsePosition - 2) <> "-"c OrElse _
+                    text(parsePosition - 1) <> "-"c OrElse _
                     text(parsePosition - 0) <> ">"c)
 
                 If text(parsePosition) = Chr(10) Then
@@ -1537,8 +1544,8 @@ Public Class SitemapGenerator
         Dim i As Integer
         Dim index As Integer
 
-        tag.Replace(Chr(10), " ")
-        tag.Replace(Chr(13), " ")
+        tag = tag.Replace(Chr(10), " ")
+        tag = tag.Replace(Chr(13), " ")
 
         For i = 0 To tag.Length - attr.Length
             If attr = tag.Substring(i, attr.Length) Then

@@ -90,12 +90,12 @@ Public Class Spider
             End While
 
             If Not hostpathuri.AbsolutePath.IndexOf("/../") < 0 Then
-                Me.LogBox.Text &= ("Problem with '" & refuri.ToString() & "' and '" & cannonicaluri.ToString & "'" & ControlChars.Cr & ControlChars.Lf)
+                ShowText(Me.LogBox, Me.LogBox.Text & ("Problem with '" & refuri.ToString() & "' and '" & cannonicaluri.ToString & "'" & ControlChars.Cr & ControlChars.Lf))
 
             End If
         Catch ex As Exception
-            If Not Threading.Thread.CurrentThread.ThreadState = Threading.ThreadState.AbortRequested Then
-                Me.LogBox.Text &= ("Error in CreateURI( '" & referrer & "', '" & uri & "'): " & ex.Message & ControlChars.Cr & ControlChars.Lf)
+            If (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0 Then
+                ShowText(Me.LogBox, Me.LogBox.Text & ("Error in CreateURI( '" & referrer & "', '" & uri & "'): " & ex.Message & ControlChars.Cr & ControlChars.Lf))
             End If
             Exit Sub
         End Try
@@ -123,15 +123,15 @@ Public Class Spider
 	Public Sub ReportStatus(ByRef text As String)
 		Select Case System.Threading.Thread.CurrentThread.Name
 			Case "worker0"
-				Me.WorkerStatusBoxes(0).Text = text
+				ShowText(Me.WorkerStatusBoxes(0), text)
 			Case "worker1"
-				Me.WorkerStatusBoxes(1).Text = text
+				ShowText(Me.WorkerStatusBoxes(1), text)
 			Case "worker2"
-				Me.WorkerStatusBoxes(2).Text = text
+				ShowText(Me.WorkerStatusBoxes(2), text)
 			Case "worker3"
-				Me.WorkerStatusBoxes(3).Text = text
+				ShowText(Me.WorkerStatusBoxes(3), text)
 			Case "worker4"
-				Me.WorkerStatusBoxes(4).Text = text
+				ShowText(Me.WorkerStatusBoxes(4), text)
 		End Select
 	End Sub
 	Public Sub ResolveLinks(ByRef urlarray As ArrayList, ByRef referrer As String)
@@ -154,9 +154,9 @@ Public Class Spider
 			Me.ReportStatus("Getting " + uri)
 			If lastmod Is Nothing Then lastmod = ""
 
-			Me.PendingCountBox.Text = Me.PendingUrls.Count.ToString()
-			Me.VisitedCountBox.Text = Me.VisitedHashes.Count.ToString()
-			Me.NotIndexedCountBox.Text = Me.NotIndexedHashes.Count.ToString()
+			ShowText(Me.PendingCountBox, Me.PendingUrls.Count.ToString())
+			ShowText(Me.VisitedCountBox, Me.VisitedHashes.Count.ToString())
+			ShowText(Me.NotIndexedCountBox, Me.NotIndexedHashes.Count.ToString())
 
 
 			status = UrlFilters.GetFilterAction(Me.FilterList, uri)
@@ -170,6 +170,8 @@ Public Class Spider
 					rvl = CrawlState.C19(uri, contenttype, lastmod, Nothing, True)
 				End If
 			Catch ex2 As Exception
+				' A page that can't be fetched is not listed.
+				Return False
 			End Try
 			If (rvl <> "") And (contenttype Like "text/html*") Then
 
@@ -183,8 +185,8 @@ Public Class Spider
 
 			Return True
 		Catch ex As Exception
-			If Not Threading.Thread.CurrentThread.ThreadState = Threading.ThreadState.AbortRequested Then
-				Me.LogBox.Text &= ("Error analyzing URL '" & uri & "': " & ex.Message & " [" & ex.StackTrace & "]" & ControlChars.Cr & ControlChars.Lf)
+			If (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0 Then
+				ShowText(Me.LogBox, Me.LogBox.Text & ("Error analyzing URL '" & uri & "': " & ex.Message & " [" & ex.StackTrace & "]" & ControlChars.Cr & ControlChars.Lf))
 			End If
 			Return False
 		End Try
@@ -229,7 +231,7 @@ Public Class Spider
 						lstr.SubItems.Add("")
 						lstr.SubItems.Add("")
 
-						Me.ResultsList.Items.Add(lstr)
+						AddResult(lstr)
 
 					Else
 						SyncLock GetType(ArrayList)
@@ -250,6 +252,29 @@ Public Class Spider
 				Exit Sub
 			End If
 		Loop
+	End Sub
+
+	''' <summary>
+	''' Sets box's text on the thread that made the box, for the workers that call it from
+	''' their own.
+	''' </summary>
+	Private Sub ShowText(ByVal box As TextBox, ByVal text As String)
+		If box.InvokeRequired Then
+			box.Invoke(New Action(Of TextBox, String)(AddressOf ShowText), box, text)
+		Else
+			box.Text = text
+		End If
+	End Sub
+
+	''' <summary>
+	''' Adds a found page to ResultsList on the thread that made the list.
+	''' </summary>
+	Private Sub AddResult(ByVal item As ListViewItem)
+		If Me.ResultsList.InvokeRequired Then
+			Me.ResultsList.Invoke(New Action(Of ListViewItem)(AddressOf AddResult), item)
+		Else
+			Me.ResultsList.Items.Add(item)
+		End If
 	End Sub
 
 	Public Sub RebuildVisitedHashes()

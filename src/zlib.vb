@@ -15,15 +15,29 @@ Module zlib
         Return False
     End Function
 
+    ''' <summary>
+    ''' Writes data as UTF-8 into a new gzip file; returns False when the file can't be made or
+    ''' written.
+    ''' </summary>
     Public Function gzWriteFile(ByVal filename As String, ByRef data As String) As Boolean
         Dim handle As IntPtr
         Dim success As Boolean = True
+        Dim bytes() As Byte = System.Text.Encoding.UTF8.GetBytes(data)
+        Dim namePtr As IntPtr = Marshal.StringToHGlobalAnsi(filename)
+        Dim modePtr As IntPtr = Marshal.StringToHGlobalAnsi("wb9")
+        Dim dataPtr As IntPtr = Marshal.AllocHGlobal(bytes.Length)
         Try
-            handle = gzopen(Marshal.StringToHGlobalAnsi(filename), Marshal.StringToHGlobalAnsi("wb9"))
-            gzwrite(handle, Marshal.StringToHGlobalAnsi(data), data.Length)
-            gzclose(handle)
+            Marshal.Copy(bytes, 0, dataPtr, bytes.Length)
+            handle = gzopen(namePtr, modePtr)
+            ' gzopen gives no handle for a file it can't make, and gzwrite returns the bytes taken.
+            If handle = IntPtr.Zero OrElse gzwrite(handle, dataPtr, bytes.Length) <> bytes.Length Then success = False
+            If handle <> IntPtr.Zero AndAlso gzclose(handle) <> 0 Then success = False
         Catch ex As Exception
             success = False
+        Finally
+            Marshal.FreeHGlobal(namePtr)
+            Marshal.FreeHGlobal(modePtr)
+            Marshal.FreeHGlobal(dataPtr)
         End Try
         Return success
     End Function
@@ -40,7 +54,7 @@ Module zlib
         Dim file2Ptr As IntPtr = Marshal.StringToHGlobalAnsi(file2)
         mode0Ptr = Marshal.StringToHGlobalAnsi(mode0)
         mode9Ptr = Marshal.StringToHGlobalAnsi(mode9)
-        textPtr = Marshal.StringToHGlobalUni(text)
+        textPtr = Marshal.StringToHGlobalAnsi(text)
         gzFile = IntPtr.Zero
         gzFile = gzopen(file1Ptr, mode0Ptr)
         MsgBox(gzwrite(gzFile, textPtr, text.Length))
@@ -58,11 +72,15 @@ Module zlib
             Dim rc As Integer
             Dim srcPtr As IntPtr
             Dim dest As String = New String(Chr(0), CInt(srcLen + srcLen * 0.01 + 12))
-            destLen = dest.Length
+            ' zlib counts bytes, two to a character here, and its output may hold zero bytes.
+            destLen = dest.Length * 2
             srcPtr = Marshal.StringToHGlobalUni(src)
             destPtr = Marshal.StringToHGlobalUni(dest)
             rc = compress(destPtr, destLen, srcPtr, src.Length * 2)
-            dest = Marshal.PtrToStringUni(destPtr)
+            dest = Marshal.PtrToStringUni(destPtr, (destLen + 1) \ 2)
+            Marshal.FreeHGlobal(srcPtr)
+            Marshal.FreeHGlobal(destPtr)
+            If rc <> 0 Then Return ""
             CompressString = Left(dest, destLen)
         Catch ex As Exception
             CompressString = ""
@@ -77,14 +95,36 @@ Module zlib
         destPtr = Marshal.StringToHGlobalUni(dest)
         rc = uncompress(destPtr, OrigSize, srcPtr, src.Length * 2)
         dest = Marshal.PtrToStringUni(destPtr)
+        Marshal.FreeHGlobal(srcPtr)
+        Marshal.FreeHGlobal(destPtr)
         Return Left(dest, OrigSize)
+    End Function
+
+    ''' <summary>
+    ''' Like uncompress, for raw deflate data without zlib's header and checksum, such as the
+    ''' body of a gzip file. Returns 0, or zlib's Z_DATA_ERROR (-3) or Z_BUF_ERROR (-5).
+    ''' </summary>
+    Private Function uncompressRaw(ByVal dest As IntPtr, ByRef destLen As Integer, ByVal src As IntPtr, ByVal srcLen As Integer) As Integer
+        Dim input(srcLen - 1) As Byte
+        Dim output As New System.IO.MemoryStream
+        Marshal.Copy(src, input, 0, srcLen)
+        Try
+            Dim inflater As New System.IO.Compression.DeflateStream(New System.IO.MemoryStream(input), System.IO.Compression.CompressionMode.Decompress)
+            inflater.CopyTo(output)
+        Catch ex As System.IO.InvalidDataException
+            Return -3
+        End Try
+        If output.Length > destLen Then Return -5
+        destLen = CInt(output.Length)
+        Marshal.Copy(output.ToArray(), 0, dest, destLen)
+        Return 0
     End Function
 
     Public Function DecompressGzipString(ByVal src As String) As String
         Dim b0, b1, b2, b3 As Byte
         Dim bufferSize As Integer
         Dim destPtr, srcPtr As IntPtr
-        Dim writer As New System.IO.StreamWriter("C:\test.txt.gz", False, System.Text.Encoding.ASCII)
+        Dim writer As New System.IO.StreamWriter(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "test.txt.gz"), False, System.Text.Encoding.ASCII)
         writer.Write(src)
         writer.Close()
         If Asc(src.Chars(0)) <> 31 Then
@@ -105,23 +145,26 @@ Module zlib
             Return Nothing
         End If
         MsgBox("Original Size = " & originalSize.ToString())
-        body = src.Substring(9, src.Length - 17)
+        ' Ten bytes of header and eight of trailer surround the raw deflate data.
+        body = src.Substring(10, src.Length - 18)
         src = Nothing
         bodyLength = body.Length
         bufferSize = originalSize * 2
         output = New String(Chr(0), bufferSize)
         srcPtr = Marshal.StringToHGlobalAnsi(body)
         destPtr = Marshal.StringToHGlobalAnsi(output)
-        rc = uncompress(destPtr, originalSize, srcPtr, bodyLength)
+        rc = uncompressRaw(destPtr, originalSize, srcPtr, bodyLength)
         MsgBox("Result = " & rc.ToString())
-        output = Marshal.PtrToStringUni(destPtr, bufferSize \ 2)
+        output = Marshal.PtrToStringAnsi(destPtr, originalSize)
+        Marshal.FreeHGlobal(srcPtr)
+        Marshal.FreeHGlobal(destPtr)
         MsgBox(Left(output, originalSize))
         Return Left(output, originalSize)
     End Function
 
     Public Function DecompressGzipBuffer(ByRef src As Byte()) As String
         Dim i As Integer
-        Dim writer As New System.IO.StreamWriter("C:\test.txt.gz", False, System.Text.Encoding.ASCII)
+        Dim writer As New System.IO.StreamWriter(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "test.txt.gz"), False, System.Text.Encoding.ASCII)
         For i = 0 To src.Length - 1
             writer.Write(Chr(src(i)))
         Next

@@ -52,6 +52,24 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub EditingSeveralUrlsAtOnceKeepsWhatTheyDoNotShare()
+        Using main As MainForm = StartMainForm(),
+              dialogs As New Dialogs(Sub(f)
+                                         Dim edit As UrlEditForm = TryCast(f, UrlEditForm)
+                                         If edit Is Nothing Then Return
+                                         edit.ChangeFreqBox.SelectedItem = "weekly"
+                                         edit.OkButton.PerformClick()
+                                     End Sub)
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "2006-01-02", "daily", "0.2"}))
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/b.html", "2006-03-04", "daily", "0.8"}))
+            main.UrlsListView.Items(0).Selected = True
+            main.UrlsListView.Items(1).Selected = True
+            main.EditUrl(-1)
+            Assert.Equal({"http://site.test/a.html|2006-01-02|weekly|0.2", "http://site.test/b.html|2006-03-04|weekly|0.8"}, main.UrlsListView.Items.Cast(Of ListViewItem).Select(AddressOf Cells).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AddedAndEditedUrlListIsReadByGenerate()
         Dim folder As String = TempFolder()
         File.WriteAllText(Path.Combine(folder, "first.txt"), "http://site.test/first.html" & vbLf)

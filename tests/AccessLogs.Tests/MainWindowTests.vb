@@ -29,7 +29,7 @@ Public Class MainWindowTests
     Public Sub GenerateCollectsEverySourceOnceAndDropsWhatFiltersMatch()
         Dim folder As String = TempFolder()
         Dim list As String = Path.Combine(folder, "urls.txt")
-        File.WriteAllText(list, "http://site.test/a.html priority=0.1" & vbLf & "http://site.test/list.html priority=0.3" & vbLf & "http://site.test/old.html~" & vbLf)
+        File.WriteAllText(list, "http://site.test/a.html priority=0.1" & vbLf & "http://site.test/list.html priority=0.3" & vbLf & "http://site.test/old.html~" & vbLf & "http://site.test/last.html")
         Dim www As String = Path.Combine(folder, "www")
         Directory.CreateDirectory(Path.Combine(www, "sub"))
         File.WriteAllText(Path.Combine(www, "sub", "d.html"), "d")
@@ -37,9 +37,11 @@ Public Class MainWindowTests
         Dim log As String = Path.Combine(folder, "access.log")
         File.WriteAllText(log, "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /ok.html HTTP/1.1"" 200 5" & vbLf &
                                "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""HEAD /same.html HTTP/1.0"" 304 0" & vbLf &
-                               "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /gone.html HTTP/1.1"" 404 9" & vbLf)
+                               "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /gone.html HTTP/1.1"" 404 9" & vbLf &
+                               "1.2.3.4 - - [01/Jan/2006:00:00:00 +0000] ""GET /end.html HTTP/1.1"" 200 5")
         Using main As MainForm = StartMainForm()
             main.DateFormatMinutesMenuItem.PerformClick()
+            main.BaseUrlTextBox.Text = "http://site.test/"
             main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "2006-01-02", "daily", "0.8"}))
             main._settings.AddUrlListFile(list, "")
             main._settings.AddDirectory(www, "http://site.test/files")
@@ -47,9 +49,11 @@ Public Class MainWindowTests
             main.GenerateSitemap()
             Assert.Equal({"<url><loc>http://site.test/a.html</loc><lastmod>2006-01-02</lastmod><changefreq>daily</changefreq><priority>0.8</priority></url>",
                           "<url><loc>http://site.test/list.html</loc><priority>0.3</priority></url>",
+                          "<url><loc>http://site.test/last.html</loc></url>",
                           "<url><loc>http://site.test/files/sub/d.html</loc><lastmod>2006-03-04T05:06+00:00</lastmod></url>",
-                          "<url><loc>/ok.html</loc></url>",
-                          "<url><loc>/same.html</loc></url>"}, UrlElements(main.SitemapTextBox.Text))
+                          "<url><loc>http://site.test/ok.html</loc></url>",
+                          "<url><loc>http://site.test/same.html</loc></url>",
+                          "<url><loc>http://site.test/end.html</loc></url>"}, UrlElements(main.SitemapTextBox.Text))
         End Using
     End Sub
 
@@ -66,6 +70,7 @@ Public Class MainWindowTests
                                          Dialogs.ChooseFile(f, target)
                                      End Sub)
             main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html?x=1&y=2", "", "", ""}))
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/страница.html", "", "", ""}))
             main.GenerateSitemap()
             main.SaveSitemap(False)
             Assert.Equal(main.SitemapTextBox.Text + Environment.NewLine, File.ReadAllText(target))
@@ -77,6 +82,31 @@ Public Class MainWindowTests
             End Using
             Assert.Equal({"Sitemap saved!", "Sitemap saved!"}, dialogs.Messages)
             Assert.Equal(target, main.StoreIntoTextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledOrFailedSaveLeavesTheProjectUnsaved()
+        Dim cancel As Boolean = True
+        Using main As MainForm = StartMainForm(),
+              dialogs As New Dialogs(Sub(f)
+                                         If TypeOf f Is SitemapTypeDialog Then
+                                             CType(f, SitemapTypeDialog).SitemapRadio.Checked = True
+                                             CType(f, SitemapTypeDialog).OkButton.PerformClick()
+                                         ElseIf cancel AndAlso f.GetType().Name = "DialogForm" Then
+                                             f.Close()
+                                         Else
+                                             Dialogs.ChooseFile(f, "/proc/sitemap.xml.gz")
+                                         End If
+                                     End Sub)
+            main.UrlsListView.Items.Add(New ListViewItem({"http://site.test/a.html", "", "", ""}))
+            main._isUnsaved = True
+            main.SaveSitemap(True)
+            cancel = False
+            main.SaveSitemap(True)
+            main.NewMenuItem.PerformClick()
+            Assert.Equal({"The file could not be saved: Could not write /proc/sitemap.xml.gz", "Your current data is not saved. Do you want to continue?"}, dialogs.Messages)
+            Assert.Equal(1, main.UrlsListView.Items.Count)
         End Using
     End Sub
 
@@ -112,11 +142,28 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ImportUrlListFillsTheUrlsTab()
         Dim list As String = Path.Combine(TempFolder(), "urls.txt")
-        File.WriteAllText(list, "# comment" & vbLf & "http://site.test/a.html changefreq=weekly lastmod=2006-01-02" & vbLf & "http://site.test/b.html priority=2.0" & vbLf)
+        File.WriteAllText(list, "# comment" & vbLf & "http://site.test/a.html changefreq=weekly lastmod=2006-01-02" & vbLf & "http://site.test/b.html priority=2.0")
         Using main As MainForm = StartMainForm(), dialogs As New Dialogs(Sub(f) Dialogs.ChooseFile(f, list))
             main.ImportUrlListMenuItem.PerformClick()
             Assert.Equal({"http://site.test/a.html|2006-01-02|weekly|", "http://site.test/b.html|||"},
                          main.UrlsListView.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesEverySelectedEntryAndTheEditMenuFollowsTheTab()
+        Using main As MainForm = StartMainForm()
+            For Each url As String In {"http://site.test/1.html", "http://site.test/2.html", "http://site.test/3.html"}
+                main.UrlsListView.Items.Add(New ListViewItem({url, "", "", ""}))
+            Next
+            main.UrlsListView.Items(1).Selected = True
+            main.UrlsListView.Items(2).Selected = True
+            main.DeleteEntryMenuItem.PerformClick()
+            Assert.Equal({"http://site.test/1.html"}, main.UrlsListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            main.UrlsListView.Items(0).Selected = True
+            Assert.True(main.DeleteEntryMenuItem.Enabled AndAlso main.EditEntryMenuItem.Enabled)
+            main.MainTabs.SelectedIndex = 5
+            Assert.False(main.DeleteEntryMenuItem.Enabled OrElse main.EditEntryMenuItem.Enabled)
         End Using
     End Sub
 

@@ -6,7 +6,7 @@ Public Class SpiderTests
     <Fact>
     Public Sub TheSpiderPutsEachPageOfTheSiteIntoTheUrlsTabOnce()
         Using site As New LocalSite()
-            site.Add("/", "<html><a href=""a.html"">a</a> <a href='sub/b.html#top'>b</a> <a href=""http://other.invalid/x.html"">out</a> <a href=""old.html~"">old</a></html>")
+            site.Add("/", "<html><a href=""a.html"">a</a> <a href='sub/b.html#top'>b</a> <a href=""http://other.invalid/x.html"">out</a> <a href=""old.html~"">old</a> <a href=""gone.html"">gone</a></html>")
             site.Add("/a.html", "<a href=""/"">home</a><a href=""sub/b.html"">b</a>", lastModified:="Sat, 04 Mar 2006 12:00:00 GMT")
             site.Add("/sub/b.html", "<frame src=""../a.html"">")
             site.Add("/old.html~", "old")
@@ -26,7 +26,14 @@ Public Class SpiderTests
                                          End Sub)
                 main.DateFormatDayMenuItem.PerformClick()
                 main.BaseUrlTextBox.Text = site.BaseUrl
-                main.StartSpider("")
+                ' The workers must reach the windows' controls through the thread that made them.
+                Control.CheckForIllegalCrossThreadCalls = True
+                Try
+                    main.StartSpider("")
+                Finally
+                    Control.CheckForIllegalCrossThreadCalls = False
+                End Try
+                Assert.Contains("/gone.html", site.Requests)
                 Assert.Equal({site.BaseUrl + "|", site.BaseUrl + "a.html|2006-03-04", site.BaseUrl + "sub/b.html|"},
                              main.UrlsListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text + "|" + i.SubItems(1).Text).ToArray())
                 Assert.Equal(1, counts.Count)

@@ -28,25 +28,28 @@ Public Class UploadAndNotifyTests
     End Sub
 
     ''' <summary>
-    ''' Upload from the Sitemap menu with the given password; returns the log box's text after
-    ''' Start and checks that the dialog came back with the stored settings.
+    ''' Upload from the Sitemap menu with the given password, and the remote path when one is
+    ''' given; returns the log box's text after Start and checks that the dialog came back with
+    ''' the stored settings.
     ''' </summary>
-    Private Shared Function Upload(ByVal password As String) As String
+    Private Shared Function Upload(ByVal password As String, Optional ByVal remotePath As String = Nothing) As String
         Dim local As String = Path.Combine(TempFolder(), "sitemap.xml")
         File.WriteAllText(local, "<urlset>" & vbCrLf & "</urlset>" & vbCrLf)
         Dim log As String = Nothing
+        Dim reopened As String() = Nothing
         Using main As MainForm = StartMainForm(),
               dialogs As New Dialogs(Sub(f)
                                          Dim ftp As FtpUploadForm = TryCast(f, FtpUploadForm)
                                          If ftp Is Nothing Then Return
                                          If log IsNot Nothing Then
-                                             Assert.Equal({"sitemap", password, "127.0.0.1"}, {ftp.UserTextBox.Text, ftp.PassTextBox.Text, ftp.ServerTextBox.Text})
+                                             reopened = {ftp.UserTextBox.Text, ftp.PassTextBox.Text, ftp.ServerTextBox.Text, ftp.PathTextBox.Text}
                                              ftp.Close()
                                              Return
                                          End If
                                          ftp.UserTextBox.Text = "sitemap"
                                          ftp.PassTextBox.Text = password
                                          ftp.ServerTextBox.Text = "127.0.0.1"
+                                         If remotePath IsNot Nothing Then ftp.PathTextBox.Text = remotePath
                                          ftp.StartButton.PerformClick()
                                          log = ftp.LogTextBox.Text
                                          ftp.StartButton.PerformClick()
@@ -57,6 +60,7 @@ Public Class UploadAndNotifyTests
             main.UploadMenuItem.PerformClick()
             main.UploadMenuItem.PerformClick()
         End Using
+        Assert.Equal({"sitemap", password, "127.0.0.1", If(remotePath, "sitemap.xml")}, reopened)
         Return log
     End Function
 
@@ -67,6 +71,8 @@ Public Class UploadAndNotifyTests
                                   Dim log As String = Upload("secret")
                                   Assert.Equal("<urlset>" & vbCrLf & "</urlset>" & vbCrLf, File.ReadAllText(Path.Combine(folder, "sitemap.xml")))
                                   Assert.StartsWith("221", log)
+                                  Upload("secret", "typed.xml")
+                                  Assert.True(File.Exists(Path.Combine(folder, "typed.xml")))
                               End Sub)
     End Sub
 
