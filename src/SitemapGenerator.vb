@@ -1068,6 +1068,8 @@ Public Class SitemapGenerator
         FileOpen(fn, filename, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
         losb.Length = 0
+        ' site stays Nothing without a usable base URL.
+        Uri.TryCreate(baseUrlTextBox.Text, UriKind.Absolute, site)
 
         ' A last line without a line feed of its own ends with the file.
         Do While (EOF(fn) = False Or losb.Length > 0) And limitReached = False
@@ -1088,7 +1090,7 @@ Public Class SitemapGenerator
 
                 obj.Location = ParseStatusLine(line, statuscode)
                 If statuscode = 200 Or statuscode = 304 Then
-                    If Uri.TryCreate(baseUrlTextBox.Text, UriKind.Absolute, site) AndAlso Uri.TryCreate(site, obj.Location, resolved) Then obj.Location = resolved.AbsoluteUri
+                    If site IsNot Nothing AndAlso Uri.TryCreate(site, obj.Location, resolved) Then obj.Location = resolved.AbsoluteUri
                     obj.LastModified = Nothing
                     obj.ChangeFreq = GetChangeFrequency()
                     obj.PriorityValue = GetPriorityText()
