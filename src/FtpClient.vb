@@ -34,7 +34,7 @@ Public Class FtpClient
     ''' Returns the server's replies and the client's errors since the last call. Without a
     ''' connection they stay, so each call tells why.
     ''' </summary>
-    Public Function X39() As String
+    Public Function ReadLog() As String
         Dim text As String = log.ToString()
         If Connected Then log.Length = 0
         Return text
@@ -43,14 +43,14 @@ Public Class FtpClient
     ''' <summary>
     ''' Logs in with user and password.
     ''' </summary>
-    Public Sub I39(ByVal user As String, ByVal password As String)
+    Public Sub Login(ByVal user As String, ByVal password As String)
         If Command("USER " + user) = 331 Then Command("PASS " + password)
     End Sub
 
     ''' <summary>
-    ''' Uploads localFile in binary mode as remoteName. The third argument is not used.
+    ''' Uploads localFile in binary mode as remoteName.
     ''' </summary>
-    Public Sub Q39(ByVal localFile As String, ByVal remoteName As String, ByVal reserved As Integer)
+    Public Sub UploadFile(ByVal localFile As String, ByVal remoteName As String)
         Dim data() As Byte = IO.File.ReadAllBytes(localFile)
         Command("TYPE I")
         Command("PASV")
@@ -69,7 +69,7 @@ Public Class FtpClient
     ''' <summary>
     ''' Says goodbye and closes the connection.
     ''' </summary>
-    Public Sub G39()
+    Public Sub Disconnect()
         Try
             Command("QUIT")
         Finally

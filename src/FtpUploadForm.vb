@@ -1,6 +1,6 @@
 Public Class FtpUploadForm
 
-    Public SourceDirectory As String = "", SourceFileName As String = ""
+    Public LocalFile As String = "", RemotePath As String = ""
 
     Public Sub New()
         MyBase.New()
@@ -35,27 +35,27 @@ Public Class FtpUploadForm
 
             Dim FTP As New FtpClient(Me.ServerTextBox.Text, 21)
             ' Each assignment replaces the log, so only the latest text stays visible.
-            LogTextBox.Text = FTP.X39()
+            LogTextBox.Text = FTP.ReadLog()
 
             ProgressBar.PerformStep()
             If FTP.Connected = True Then      'Si estamos conectados
 
-                LogTextBox.Text = FTP.X39()
-                FTP.I39(Me.UserTextBox.Text, Me.PassTextBox.Text)
+                LogTextBox.Text = FTP.ReadLog()
+                FTP.Login(Me.UserTextBox.Text, Me.PassTextBox.Text)
                 ProgressBar.PerformStep()
-                LogTextBox.Text = FTP.X39()
+                LogTextBox.Text = FTP.ReadLog()
 
-                FTP.Q39(SourceDirectory, PathTextBox.Text, 184)        'Enviamos el fichero
+                FTP.UploadFile(LocalFile, PathTextBox.Text)        'Enviamos el fichero
 
                 ProgressBar.PerformStep()
-                LogTextBox.Text = FTP.X39()
+                LogTextBox.Text = FTP.ReadLog()
 
-                FTP.G39()         'Cerramos
-                LogTextBox.Text = FTP.X39()
+                FTP.Disconnect()         'Cerramos
+                LogTextBox.Text = FTP.ReadLog()
 
                 ProgressBar.PerformStep()
             Else
-                LogTextBox.Text = FTP.X39()
+                LogTextBox.Text = FTP.ReadLog()
             End If
         Catch o_Exception As Exception
             LogTextBox.Text = o_Exception.ToString()
@@ -74,7 +74,7 @@ Public Class FtpUploadForm
         PassTextBox.Text = AppSettings.GetRegistry("FTPPass", "")
         ServerTextBox.Text = AppSettings.GetRegistry("FTPServer", "")
         ' Until a path is stored, the file goes where the sitemap URL points.
-        PathTextBox.Text = AppSettings.GetRegistry("FTPPath", SourceFileName)
+        PathTextBox.Text = AppSettings.GetRegistry("FTPPath", RemotePath)
 
     End Sub
 End Class

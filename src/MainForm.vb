@@ -86,16 +86,16 @@ Partial Public Class MainForm
                 Return
             End If
             Dim ftp As New FtpUploadForm
-            ftp.SourceDirectory = StoreIntoTextBox.Text
+            ftp.LocalFile = StoreIntoTextBox.Text
             Try
-                ftp.SourceFileName = SitemapUrlTextBox.Text.Substring(BaseUrlTextBox.Text.Length)
+                ftp.RemotePath = SitemapUrlTextBox.Text.Substring(BaseUrlTextBox.Text.Length)
             Catch
                 ' The ".gz" test looks at the local stored file path, not at the URL. A store
                 ' path of "C:\out\sitemap.xml.gz" gives "/sitemap.xml.gz".
-                If ftp.SourceDirectory Like "*.gz" Then
-                    ftp.SourceFileName = "/sitemap.xml.gz"
+                If ftp.LocalFile Like "*.gz" Then
+                    ftp.RemotePath = "/sitemap.xml.gz"
                 Else
-                    ftp.SourceFileName = "/sitemap.xml"
+                    ftp.RemotePath = "/sitemap.xml"
                 End If
             End Try
             ftp.ShowDialog()
