@@ -46,15 +46,15 @@ Public Class CrawlForm
 
         Try
             Dim AllWasWell As Boolean = True
-            Dim s1, s2 As String
-            s1 = Me.BaseUrl
-            s2 = Me.UrlBox.Text
-            If s1.Length > s2.Length Then
+            Dim expected, entered As String
+            expected = Me.BaseUrl
+            entered = Me.UrlBox.Text
+            If expected.Length > entered.Length Then
                 AllWasWell = False
             Else
-                s2 = s2.Substring(0, s1.Length)
+                entered = entered.Substring(0, expected.Length)
             End If
-            If Not AllWasWell OrElse s1 <> s2 Then
+            If Not AllWasWell OrElse expected <> entered Then
                 Me.UrlBox.BackColor = Color.Chartreuse
                 MsgBox("The URL you have entered does not match your base URL!", MsgBoxStyle.OKOnly + MsgBoxStyle.Exclamation, "Information")
                 Me.UrlBox.Text = Me.BaseUrl
@@ -67,7 +67,7 @@ Public Class CrawlForm
         ' Spider
         Dim I As Integer
         CrawlState.NoLongerIndexing = False
-        CrawlState.AntalIndexed = 0
+        CrawlState.IndexedCount = 0
         CrawlState.CurrentlyMain = 0
         ' Enter now presses Stop instead of Start.
         Me.AcceptButton = Me.StopButton

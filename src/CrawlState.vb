@@ -6,7 +6,7 @@ Imports System.Net
 ''' </summary>
 Module CrawlState
     Public NoLongerIndexing As Boolean = False
-    Public AntalIndexed As Integer = 0
+    Public IndexedCount As Integer = 0
     Public CurrentlyMain As Integer = 0
 
     ''' <summary>
@@ -21,10 +21,9 @@ Module CrawlState
 
     ''' <summary>
     ''' Fetches uri and returns its text. contenttype gets the response's content type and
-    ''' lastmod its Last-Modified header, "" where the server sends none. The last two
-    ''' arguments are not used.
+    ''' lastmod its Last-Modified header, "" where the server sends none.
     ''' </summary>
-    Public Function C19(ByVal uri As String, ByRef contenttype As String, ByRef lastmod As String, ByVal reserved As Object, ByVal flag As Boolean) As String
+    Public Function FetchPage(ByVal uri As String, ByRef contenttype As String, ByRef lastmod As String) As String
         contenttype = ""
         lastmod = ""
         Dim response As WebResponse = WebRequest.Create(uri).GetResponse()

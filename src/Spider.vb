@@ -43,12 +43,9 @@ Public Class Spider
     End Sub
 
     Public Sub NormalizeUrl(ByRef uri As String)
-        Dim dblstart, sglahead As Integer
         Dim sb As System.Text.StringBuilder
 
         sb = New System.Text.StringBuilder(uri.Length)
-        dblstart = 1
-        sglahead = 1
 
         sb.Append(uri)
         sb.Replace("//", "/")
@@ -101,7 +98,6 @@ Public Class Spider
         End Try
 
         ' Check if we are on an other host than the startpage
-        Dim ldx As Integer = Me.BaseHost.Length
         If String.Compare(hostpathuri.ToString, 0, Me.BaseHost, 0, Me.BaseHost.Length) <> 0 Then
             Me.AddNotIndexed(hostpathuri.ToString)
             Exit Sub
@@ -164,21 +160,21 @@ Public Class Spider
 				Me.ReportStatus("[excluded by filter]")
 				Return False
 			End If
-			Dim rvl As String = New String(Chr(0), 0)
+			Dim page As String = ""
 			Try
 				If (uri IsNot Nothing) And (lastmod IsNot Nothing) Then
-					rvl = CrawlState.C19(uri, contenttype, lastmod, Nothing, True)
+					page = CrawlState.FetchPage(uri, contenttype, lastmod)
 				End If
 			Catch ex2 As Exception
 				' A page that can't be fetched is not listed.
 				Return False
 			End Try
-			If (rvl <> "") And (contenttype Like "text/html*") Then
+			If (page <> "") And (contenttype Like "text/html*") Then
 
-				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(rvl, "a", "href"), uri)
-				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(rvl, "frame", "src"), uri)
-				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(rvl, "area", "href"), uri)
-				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(rvl, "link", "href"), uri)
+				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(page, "a", "href"), uri)
+				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(page, "frame", "src"), uri)
+				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(page, "area", "href"), uri)
+				Me.ResolveLinks(HtmlParser.ExtractAttributeValues(page, "link", "href"), uri)
 			End If
 
 			If status = UrlFilters.FilterAction.NoIndex Then Return False
@@ -197,10 +193,10 @@ Public Class Spider
 		Dim uri As String
 		Dim lastmod As String
 
-		Dim lstr As ListViewItem
+		Dim item As ListViewItem
 
 		Do
-			Dim drawwait As Integer = 20
+			Dim idleWaits As Integer = 20
 
 			If ((Me.PendingUrls.Count > 0) And (Me.VisitedHashes.Count <= 50000)) Then
 
@@ -221,17 +217,17 @@ Public Class Spider
 					End Try
 
 					If result = True Then
-						lstr = New ListViewItem(uri)
-						lstr.ImageIndex = 0
+						item = New ListViewItem(uri)
+						item.ImageIndex = 0
 						Try
-							lstr.SubItems.Add(DateUtils.FormatDate(DateTime.Parse(lastmod), Me.DateFormat))
+							item.SubItems.Add(DateUtils.FormatDate(DateTime.Parse(lastmod), Me.DateFormat))
 						Catch
-							lstr.SubItems.Add("")
+							item.SubItems.Add("")
 						End Try
-						lstr.SubItems.Add("")
-						lstr.SubItems.Add("")
+						item.SubItems.Add("")
+						item.SubItems.Add("")
 
-						AddResult(lstr)
+						AddResult(item)
 
 					Else
 						SyncLock GetType(ArrayList)
@@ -242,12 +238,12 @@ Public Class Spider
 
 				End If
 			End If
-			While (Me.PendingUrls.Count = 0 And drawwait > 0)
-				drawwait -= 1
+			While (Me.PendingUrls.Count = 0 And idleWaits > 0)
+				idleWaits -= 1
 				Me.ReportStatus("[idle]")
 				Threading.Thread.Sleep(500)
 			End While
-			If drawwait = 0 Then
+			If idleWaits = 0 Then
 				Me.ReportStatus("[stopped]")
 				Exit Sub
 			End If
@@ -278,11 +274,11 @@ Public Class Spider
 	End Sub
 
 	Public Sub RebuildVisitedHashes()
-		Dim lstr As ListViewItem
+		Dim item As ListViewItem
 		Try
 			Me.VisitedHashes.Clear()
-			For Each lstr In Me.ResultsList.Items
-				Me.VisitedHashes.Add(lstr.SubItems(0).Text.GetHashCode)
+			For Each item In Me.ResultsList.Items
+				Me.VisitedHashes.Add(item.SubItems(0).Text.GetHashCode)
 			Next
 		Catch ex As Exception
 		End Try
