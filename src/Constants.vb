@@ -1,8 +1,9 @@
 Module Constants
     Public Const Version As String = "0.97a"
     ''' <summary>
-    ''' New Char(6) allocates seven elements, indexes 0 through 6.
+    ''' The characters that end a link's value in HtmlParser; MainForm_Load sets them. New Char(6)
+    ''' allocates seven elements, indexes 0 through 6.
     ''' </summary>
-    Public ScratchBuffer() As Char = New Char(6) {}
+    Public LinkTerminators() As Char = New Char(6) {}
 
 End Module

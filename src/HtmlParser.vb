@@ -71,7 +71,7 @@ Module HtmlParser
             Dim tmp As String = source.Substring(pos)
             ' Keeps the earliest position of any terminating character, so the value ends at the
             ' first one found. With none found, the rest of the text is returned.
-            For Each term In Constants.ScratchBuffer
+            For Each term In Constants.LinkTerminators
                 ix = tmp.IndexOf(term)
                 If ix >= 0 And ix < len Then len = ix
             Next term
@@ -131,7 +131,7 @@ Module HtmlParser
                         state = ParseState.Token_End
                     Case ParseState.Token_End
                         ' expect the rest (until a terminating character)
-                        list.Add(readUntilTerminating(text, pos, state).Trim(Constants.ScratchBuffer))
+                        list.Add(readUntilTerminating(text, pos, state).Trim(Constants.LinkTerminators))
                         state = ParseState.Token_Stag
                     Case Else
                         state = ParseState.Token_Stag

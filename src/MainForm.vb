@@ -736,14 +736,14 @@ Partial Public Class MainForm
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '  ascii chars that should not be used as filenames characters
-        Constants.ScratchBuffer(0) = Microsoft.VisualBasic.ChrW(0009)
+        Constants.LinkTerminators(0) = Microsoft.VisualBasic.ChrW(0009)
         ' Indices 0 to 5 hold tab, line feed, carriage return, space, double quote and
         ' apostrophe.
-        Constants.ScratchBuffer(1) = Microsoft.VisualBasic.ChrW(0010)
-        Constants.ScratchBuffer(2) = Microsoft.VisualBasic.ChrW(0013)
-        Constants.ScratchBuffer(3) = Microsoft.VisualBasic.ChrW(0032)
-        Constants.ScratchBuffer(4) = Microsoft.VisualBasic.ChrW(0034)
-        Constants.ScratchBuffer(5) = Microsoft.VisualBasic.ChrW(0039)
+        Constants.LinkTerminators(1) = Microsoft.VisualBasic.ChrW(0010)
+        Constants.LinkTerminators(2) = Microsoft.VisualBasic.ChrW(0013)
+        Constants.LinkTerminators(3) = Microsoft.VisualBasic.ChrW(0032)
+        Constants.LinkTerminators(4) = Microsoft.VisualBasic.ChrW(0034)
+        Constants.LinkTerminators(5) = Microsoft.VisualBasic.ChrW(0039)
 
         ' set the window text
         Text = "ELVEZA Gsitemap 0.97a - Free Google Sitemap Generator for Windows"
