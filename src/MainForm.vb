@@ -24,7 +24,7 @@ Partial Public Class MainForm
     ''' boxes. It is Nothing before Load runs, so nothing that touches it may be called from the
     ''' constructor.
     ''' </summary>
-    Public _settings As SitemapGenerator
+    Public _generator As SitemapGenerator
     ' has the sitemap been generated?
     Public _isGenerated As Boolean = False
 
@@ -135,7 +135,7 @@ Partial Public Class MainForm
         Dim crawl As New CrawlForm
         crawl.BaseUrl = BaseUrlTextBox.Text
         crawl.PendingUrl = url
-        crawl.Engine = New Spider(UrlsListView, FiltersListView, StatusTextBox, _settings.DateTimeFormat)
+        crawl.Engine = New Spider(UrlsListView, FiltersListView, StatusTextBox, _generator.DateTimeFormat)
         crawl.ShowDialog()
     End Sub
 
@@ -220,7 +220,7 @@ Partial Public Class MainForm
             While FiltersListView.Items.Count > 0
                 FiltersListView.Items.RemoveAt(0)
             End While
-            _settings.ClearAll()
+            _generator.ClearAll()
             _isGenerated = False
             DeleteButton.Enabled = False
             CheckButton.Enabled = False
@@ -349,9 +349,9 @@ Partial Public Class MainForm
                 ' Only a saved sitemap updates the store path, which UploadSitemap later reads as
                 ' its source.
                 StoreIntoTextBox.Text = saveDialog.FileName
-                _settings.SaveSitemap(saveDialog.FileName, gzip)
+                _generator.SaveSitemap(saveDialog.FileName, gzip)
             Else
-                _settings.WriteConfigFile(saveDialog.FileName, gzip)
+                _generator.WriteConfigFile(saveDialog.FileName, gzip)
             End If
         Catch ex As Exception
             MsgBox("The file could not be saved: " + ex.Message, MsgBoxStyle.Exclamation, "Information")
@@ -419,12 +419,12 @@ Partial Public Class MainForm
             Case LoadOptionsForm.LoadOption.Cancel
                 Return
             Case LoadOptionsForm.LoadOption.Merge
-                _settings.LoadConfigFile(openDialog.FileName)
+                _generator.LoadConfigFile(openDialog.FileName)
                 ' In a merge, a base URL already in the box wins over the one in the file.
                 ' VB's And evaluates both sides here, which is harmless because both are
                 ' string comparisons.
-                If Not (_settings.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
-                    BaseUrlTextBox.Text = _settings.ShortestUrl
+                If Not (_generator.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
+                    BaseUrlTextBox.Text = _generator.ShortestUrl
                 End If
                 ' A merge keeps an existing store path. Replace below always switches the path
                 ' to the opened file.
@@ -435,10 +435,10 @@ Partial Public Class MainForm
                 ResetProject()
                 ' This is cleared before loading, so only a base URL read from this file can
                 ' reach the box at the check below.
-                _settings.ShortestUrl = ""
-                _settings.LoadConfigFile(openDialog.FileName)
-                If Not (_settings.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
-                    BaseUrlTextBox.Text = _settings.ShortestUrl
+                _generator.ShortestUrl = ""
+                _generator.LoadConfigFile(openDialog.FileName)
+                If Not (_generator.ShortestUrl = "") And BaseUrlTextBox.Text = "" Then
+                    BaseUrlTextBox.Text = _generator.ShortestUrl
                 End If
                 StoreIntoTextBox.Text = openDialog.FileName
         End Select
@@ -462,7 +462,7 @@ Partial Public Class MainForm
         If openDialog.ShowDialog() <> DialogResult.OK Then
             Return
         End If
-        _settings.ParseUrlListFile(openDialog.FileName)
+        _generator.ParseUrlListFile(openDialog.FileName)
     End Sub
 
     Public Sub AddUrl()
@@ -472,11 +472,11 @@ Partial Public Class MainForm
         ' the default priority and an empty fifth cell. The list view shows only four columns,
         ' so the fifth cell has no column. The URL in column 0 comes from the dialog.
         item.SubItems.Add("")
-        item.SubItems.Add(_settings.GetChangeFrequency())
-        item.SubItems.Add(_settings.GetPriorityText())
+        item.SubItems.Add(_generator.GetChangeFrequency())
+        item.SubItems.Add(_generator.GetPriorityText())
         item.SubItems.Add("")
         urlForm.Item = item
-        urlForm.DateTimeFormat = _settings.DateTimeFormat
+        urlForm.DateTimeFormat = _generator.DateTimeFormat
         urlForm.ShowDialog()
         If urlForm.Accepted Then
             ' UrlsListView sorts ascending, so the new row is placed by its URL text, not at
@@ -600,7 +600,7 @@ Partial Public Class MainForm
                 Next
             End If
         Else
-            urlForm.DateTimeFormat = _settings.DateTimeFormat
+            urlForm.DateTimeFormat = _generator.DateTimeFormat
             urlForm.Item = UrlsListView.Items(index)
             urlForm.ShowDialog()
             ' The dialogs edit the row in place, and Mono refuses to set a row to the item the
@@ -661,7 +661,7 @@ Partial Public Class MainForm
         ' for the sitemap tab. The output goes to SitemapTextBox, which was handed to the
         ' generator in MainForm_Load.
         MainTabs.SelectedIndex = 5
-        _settings.GenerateSitemap()
+        _generator.GenerateSitemap()
         ' The Send toolbar branch checks this flag. If GenerateSitemap throws, the flag stays
         ' false.
         _isGenerated = True
@@ -749,9 +749,9 @@ Partial Public Class MainForm
         Text = "ELVEZA Gsitemap 0.97a - Free Google Sitemap Generator for Windows"
 
         ' initialize main sitemap object
-        _settings = New SitemapGenerator(SitemapTextBox, UrlsListView, BaseUrlTextBox, StoreIntoTextBox, UrlListsListView, DirectoriesListView, FiltersListView, AccessLogsListView, StatusTextBox)
-        ' This must come after _settings is created, because ResetProject calls
-        ' _settings.ClearAll and refills FiltersListView with the default filters.
+        _generator = New SitemapGenerator(SitemapTextBox, UrlsListView, BaseUrlTextBox, StoreIntoTextBox, UrlListsListView, DirectoriesListView, FiltersListView, AccessLogsListView, StatusTextBox)
+        ' This must come after _generator is created, because ResetProject calls
+        ' _generator.ClearAll and refills FiltersListView with the default filters.
         ResetProject()
         '  Show the form
         WindowState = FormWindowState.Maximized
@@ -801,11 +801,11 @@ Partial Public Class MainForm
         ' designer's "None" check stays.
         Dim lastmod As String = AppSettings.GetRegistry("DefaultLastMod", "NONE")
         If lastmod = "AUTOMATIC" Then
-            SetDefaultLastMod(SitemapGenerator.EntrySource2.AUTOMATIC)
+            SetDefaultLastMod(SitemapGenerator.LastModSource.AUTOMATIC)
         ElseIf lastmod = "NOW" Then
-            SetDefaultLastMod(SitemapGenerator.EntrySource2.NOW)
+            SetDefaultLastMod(SitemapGenerator.LastModSource.NOW)
         ElseIf lastmod = "NONE" Then
-            SetDefaultLastMod(SitemapGenerator.EntrySource2.NONE)
+            SetDefaultLastMod(SitemapGenerator.LastModSource.NONE)
         End If
         Dim changefreq As String = AppSettings.GetRegistry("DefaultChangeFreq", "NONE")
         If changefreq = "NONE" Then
@@ -825,30 +825,30 @@ Partial Public Class MainForm
         ElseIf changefreq = "NEVER" Then
             SetDefaultChangeFreq(SitemapGenerator.ChangeFrequency.NEVER)
         End If
-        Dim pr As String = AppSettings.GetRegistry("DefaultPriority", "NONE")
-        If pr = "NONE" Then
+        Dim priority As String = AppSettings.GetRegistry("DefaultPriority", "NONE")
+        If priority = "NONE" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.NONE)
-        ElseIf pr = "PRIORITY00" Then
+        ElseIf priority = "PRIORITY00" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY00)
-        ElseIf pr = "PRIORITY01" Then
+        ElseIf priority = "PRIORITY01" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY01)
-        ElseIf pr = "PRIORITY02" Then
+        ElseIf priority = "PRIORITY02" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY02)
-        ElseIf pr = "PRIORITY03" Then
+        ElseIf priority = "PRIORITY03" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY03)
-        ElseIf pr = "PRIORITY04" Then
+        ElseIf priority = "PRIORITY04" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY04)
-        ElseIf pr = "PRIORITY05" Then
+        ElseIf priority = "PRIORITY05" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY05)
-        ElseIf pr = "PRIORITY06" Then
+        ElseIf priority = "PRIORITY06" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY06)
-        ElseIf pr = "PRIORITY07" Then
+        ElseIf priority = "PRIORITY07" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY07)
-        ElseIf pr = "PRIORITY08" Then
+        ElseIf priority = "PRIORITY08" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY08)
-        ElseIf pr = "PRIORITY09" Then
+        ElseIf priority = "PRIORITY09" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY09)
-        ElseIf pr = "PRIORITY10" Then
+        ElseIf priority = "PRIORITY10" Then
             SetDefaultPriority(SitemapGenerator.PriorityLevel.PRIORITY10)
         End If
     End Sub
@@ -856,7 +856,7 @@ Partial Public Class MainForm
     Private Sub MainToolBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles MainToolBar.ButtonClick
         ' Dispatch goes by the button caption, not by the button object. Changing a Text value
         ' in the designer sends that button to the "To be implemented!" branch.
-        Dim button As String = e.Button.Text.ToString
+        Dim button As String = e.Button.Text
 
         If button = "Assistant" Then
             RunAssistant()
@@ -1202,21 +1202,21 @@ Partial Public Class MainForm
             Case 3
                 ' YYYY-MM-DD
                 AppSettings.SetRegistry("DateTimeFormat", "3")
-                _settings.DateTimeFormat = SitemapFormat.Day
+                _generator.DateTimeFormat = SitemapFormat.Day
                 DateFormatDayMenuItem.Checked = True
             Case 4
                 ' YYYY-MM-DDThh:mmTZD
                 AppSettings.SetRegistry("DateTimeFormat", "4")
-                _settings.DateTimeFormat = SitemapFormat.Minutes
+                _generator.DateTimeFormat = SitemapFormat.Minutes
                 DateFormatMinutesMenuItem.Checked = True
             Case 5
                 ' YYYY-MM-DDThh:mm:ssTZD
                 AppSettings.SetRegistry("DateTimeFormat", "5")
-                _settings.DateTimeFormat = SitemapFormat.Seconds
+                _generator.DateTimeFormat = SitemapFormat.Seconds
                 DateFormatSecondsMenuItem.Checked = True
             Case Else
                 AppSettings.SetRegistry("DateTimeFormat", "5")
-                _settings.DateTimeFormat = SitemapFormat.Day
+                _generator.DateTimeFormat = SitemapFormat.Day
                 DateFormatDayMenuItem.Checked = True
         End Select
     End Sub
@@ -1253,15 +1253,15 @@ Partial Public Class MainForm
         Select Case what
             Case "lastmod"
                 LastModTagMenuItem.Checked = value
-                _settings.IncludeLastMod = value
+                _generator.IncludeLastMod = value
                 AppSettings.SetRegistry("GenerateLastModTag", v)
             Case "changefreq"
                 ChangeFreqTagMenuItem.Checked = value
-                _settings.IncludeChangeFreq = value
+                _generator.IncludeChangeFreq = value
                 AppSettings.SetRegistry("GenerateChangeFrequencyTag", v)
             Case "priority"
                 PriorityTagMenuItem.Checked = value
-                _settings.IncludePriority = value
+                _generator.IncludePriority = value
                 AppSettings.SetRegistry("GeneratePriorityTag", v)
         End Select
     End Sub
@@ -1334,32 +1334,32 @@ Partial Public Class MainForm
     ''' </summary>
     ''' <param name="what">     LastMod key (NONE, AUTOMATIC or NOW)</param>
 
-    Private Sub SetDefaultLastMod(ByVal what As SitemapGenerator.EntrySource2)
+    Private Sub SetDefaultLastMod(ByVal what As SitemapGenerator.LastModSource)
         ' Stored by enum name with ToString, and read back by the same names in MainForm_Load.
         AppSettings.SetRegistry("DefaultLastMod", what.ToString)
         ' set sitemap object
-        _settings.EntrySource = what
+        _generator.LastModSetting = what
         ' define menu
         LastModNoneMenuItem.Checked = False
         LastModAutoMenuItem.Checked = False
         LastModNowMenuItem.Checked = False
         Select Case what
-            Case SitemapGenerator.EntrySource2.NONE
+            Case SitemapGenerator.LastModSource.NONE
                 LastModNoneMenuItem.Checked = True
-            Case SitemapGenerator.EntrySource2.AUTOMATIC
+            Case SitemapGenerator.LastModSource.AUTOMATIC
                 LastModAutoMenuItem.Checked = True
-            Case SitemapGenerator.EntrySource2.NOW
+            Case SitemapGenerator.LastModSource.NOW
                 LastModNowMenuItem.Checked = True
         End Select
     End Sub
     Private Sub LastModNoneMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LastModNoneMenuItem.Click
-        SetDefaultLastMod(SitemapGenerator.EntrySource2.NONE)
+        SetDefaultLastMod(SitemapGenerator.LastModSource.NONE)
     End Sub
     Private Sub LastModAutoMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LastModAutoMenuItem.Click
-        SetDefaultLastMod(SitemapGenerator.EntrySource2.AUTOMATIC)
+        SetDefaultLastMod(SitemapGenerator.LastModSource.AUTOMATIC)
     End Sub
     Private Sub LastModNowMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LastModNowMenuItem.Click
-        SetDefaultLastMod(SitemapGenerator.EntrySource2.NOW)
+        SetDefaultLastMod(SitemapGenerator.LastModSource.NOW)
     End Sub
 
     ''' <summary>
@@ -1368,7 +1368,7 @@ Partial Public Class MainForm
     ''' <param name="freq">     ChangeFreq key</param>
     Private Sub SetDefaultChangeFreq(ByVal freq As SitemapGenerator.ChangeFrequency)
         AppSettings.SetRegistry("DefaultChangeFreq", freq.ToString)
-        Me._settings.ChangeFrequencySetting = freq
+        Me._generator.ChangeFrequencySetting = freq
         ' define menu
         ChangeFreqNoneMenuItem.Checked = (freq = SitemapGenerator.ChangeFrequency.NONE)
         ChangeFreqAlwaysMenuItem.Checked = (freq = SitemapGenerator.ChangeFrequency.ALWAYS)
@@ -1410,7 +1410,7 @@ Partial Public Class MainForm
     ''' <param name="priority">     priority key</param>
     Private Sub SetDefaultPriority(ByVal priority As SitemapGenerator.PriorityLevel)
         AppSettings.SetRegistry("DefaultPriority", priority.ToString)
-        Me._settings.PrioritySetting = priority
+        Me._generator.PrioritySetting = priority
         ' define menu
         PriorityNoneMenuItem.Checked = (priority = SitemapGenerator.PriorityLevel.NONE)
         PriorityZeroMenuItem.Checked = (priority = SitemapGenerator.PriorityLevel.PRIORITY00)

@@ -7,7 +7,7 @@ Imports System.Text
 ''' </summary>
 Public Class SitemapGenerator
 
-    Public Enum EntrySource2
+    Public Enum LastModSource
         NONE
         AUTOMATIC
         NOW
@@ -81,7 +81,7 @@ Public Class SitemapGenerator
     End Structure
 
     Public DateTimeFormat As SitemapFormat = SitemapFormat.Day
-    Public EntrySource As EntrySource2 = EntrySource2.NONE
+    Public LastModSetting As LastModSource = LastModSource.NONE
     Public ChangeFrequencySetting As ChangeFrequency = ChangeFrequency.NONE
     Public PrioritySetting As PriorityLevel = PriorityLevel.NONE
 
@@ -1151,7 +1151,7 @@ Public Class SitemapGenerator
         ' In VB a string compared with Nothing is equal to it when empty, so both Nothing and
         ' "" count as no date: the default last modified date NOW gives it the time of
         ' generation, NONE and AUTOMATIC leave the element out.
-        If EntrySource = EntrySource2.NOW AndAlso e.LastModified = Nothing Then e.LastModified = DateUtils.FormatDate(DateTime.Now, DateTimeFormat)
+        If LastModSetting = LastModSource.NOW AndAlso e.LastModified = Nothing Then e.LastModified = DateUtils.FormatDate(DateTime.Now, DateTimeFormat)
         If IncludeLastMod = True AndAlso e.LastModified <> Nothing Then
             bulk = bulk + "<lastmod>" + e.LastModified + "</lastmod>"
         End If

@@ -100,7 +100,7 @@ Public Class DialogTests
               dialogs As New Dialogs(Sub(f)
                                          If TypeOf f Is DirectoryEditForm Then CType(f, DirectoryEditForm).OkButton.PerformClick()
                                      End Sub)
-            main._settings.AddDirectory(www, "http://site.test/")
+            main._generator.AddDirectory(www, "http://site.test/")
             main.EditDirectory(0)
             Assert.Equal(www + "|http://site.test/", Cells(main.DirectoriesListView.Items(0)))
             main.GenerateSitemap()
