@@ -17,10 +17,6 @@ Module DateUtils
     ''' </summary>
     Public Function ParseDate(ByVal x As String) As System.DateTime
 
-        Dim re As System.DateTime = New System.DateTime
-        Dim d As System.IFormatProvider
-        d = New System.Globalization.DateTimeFormatInfo
-
         Try
             '2004-07-01
 

@@ -16,7 +16,7 @@ Public Class FilterForm
 
     End Sub
 
-    Private Sub NewFilter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FilterForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PatternBox.Text = _pattern
         ActionBox.Text = _actionValue
         TypeBox.Text = _typeValue

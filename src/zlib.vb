@@ -46,8 +46,8 @@ Module zlib
         Dim text, mode0, mode9 As String
         Dim file1 As String = "test1.txt.gz"
         Dim file2 As String = "test2.txt.gz"
-        mode0 = New String(CType("wb0", Char()))
-        mode9 = New String(CType("wb9", Char()))
+        mode0 = "wb0"
+        mode9 = "wb9"
         text = "this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house. this is his house."
         Dim gzFile, textPtr, mode0Ptr, mode9Ptr As IntPtr
         Dim file1Ptr As IntPtr = Marshal.StringToHGlobalAnsi(file1)
