@@ -746,7 +746,7 @@ Partial Public Class MainForm
         Constants.LinkTerminators(5) = Microsoft.VisualBasic.ChrW(0039)
 
         ' set the window text
-        Text = "ELVEZA Gsitemap 0.97a - Free Google Sitemap Generator for Windows"
+        Text = "ELVEZA Gsitemap " & Constants.Version & " - Free Google Sitemap Generator for Windows"
 
         ' initialize main sitemap object
         _generator = New SitemapGenerator(SitemapTextBox, UrlsListView, BaseUrlTextBox, StoreIntoTextBox, UrlListsListView, DirectoriesListView, FiltersListView, AccessLogsListView, StatusTextBox)

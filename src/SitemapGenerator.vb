@@ -114,9 +114,7 @@ Public Class SitemapGenerator
     Private entryCount As Integer = 0
     Private Const MaxUrls As Integer = 50000
     Private Const Quote As String = """"
-    Private Const Cr As String = vbCr
     Private Const Lf As String = vbLf
-    Private Const CrLf As String = vbCrLf
     Private Const SitemapHeader As String = "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbCrLf & "<urlset xmlns=""http://www.google.com/schemas/sitemap/0.84"" " & "xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xsi:schemaLocation=""" & "http://www.google.com/schemas/sitemap/0.84 " & "http://www.google.com/schemas/sitemap/0.84/sitemap.xsd"">" & vbCrLf
     Private Const SitemapFooter As String = "</urlset>" & vbCrLf
 
