@@ -914,16 +914,7 @@ Partial Public Class MainForm
     ''' </summary>
 
     Private Sub DeleteUrlContextMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteUrlContextMenuItem.Click
-        Dim item As ListViewItem
-        ' loop over a copy of .listviews Items, as each removal shifts the rest
-        For Each item In New ArrayList(GetCurrentListView().Items)
-            ' check if the current listviewitem is selected ...
-            If item.Selected Then
-                ' remove item if it selected
-                GetCurrentListView().Items(item.Index).Remove()
-                _isUnsaved = True
-            End If
-        Next
+        DeleteSelectedEntries()
     End Sub
 
     Private Sub AddUrlMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddUrlMenuItem.Click
